@@ -138,13 +138,11 @@ Public Class frmメインメニュー
     Private Sub frmメインメニュー_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The import button stays enabled only when the setting is non-empty and FileExists finds
-        ' that setting's value as stored.
+        ' the program at the gstrMyPath-prefixed path that the click handler launches.
         If gobjIni情報.Import_EXE_MeiboKanri = "" Then
             Me.cmd名簿管理システム名簿データ取り込み.Enabled = False
         Else
-            ' The check uses the setting alone, not the gstrMyPath-prefixed path that the click
-            ' handler launches.
-            If My.Computer.FileSystem.FileExists(gobjIni情報.Import_EXE_MeiboKanri) = False Then
+            If My.Computer.FileSystem.FileExists(gstrMyPath & gobjIni情報.Import_EXE_MeiboKanri) = False Then
                 Me.cmd名簿管理システム名簿データ取り込み.Enabled = False
             End If
         End If

@@ -1,0 +1,71 @@
+''' <summary>
+''' 開始処理、操作ログ、ＥＸＥ実行
+''' </summary>
+Public Class 開始Tests
+
+    <Fact>
+    Public Sub 開始処理で設定を読みデータベースを作り使用者を設定する()
+        Dim strフォルダ As String = 開始(False, "市情報=NGT" & vbLf & "Import_EXE_MeiboKanri=import.sh")
+        Assert.Equal("NGT", gobjIni情報.市情報)
+        Assert.Equal("import.sh", gobjIni情報.Import_EXE_MeiboKanri)
+        Assert.True(IO.File.Exists(IO.Path.Combine(strフォルダ, "test.db")))
+        Assert.Equal(0, 検索("SELECT * FROM [senacclog]").Rows.Count)
+        Assert.Equal("tester", gobjユーザー.ユーザーID)
+        Assert.False(gobjユーザー.IsＤＢ更新可)
+        Assert.Equal(strフォルダ & "\", gstrMyPath)
+
+        '取り込みプログラムは開始フォルダでなくアプリケーションフォルダにあれば使える
+        IO.File.WriteAllText(IO.Path.Combine(strフォルダ, "import.sh"), "#!/bin/sh" & vbLf)
+        Using frm As New frmメインメニュー
+            frm.Show()
+            Assert.True(frm.cmd名簿管理システム名簿データ取り込み.Enabled)
+        End Using
+
+        開始(True)
+        Assert.True(gobjユーザー.IsＤＢ更新可)
+        Using frm As New frmメインメニュー
+            frm.Show()
+            Assert.False(frm.cmd名簿管理システム名簿データ取り込み.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ボタンのクリックで操作ログを使用者ごとの連番で書く()
+        開始()
+        Using frm As New Form With {.Name = "frmテスト"}
+            Dim cmd As New CustomButton With {.Name = "cmd実行"}
+            Dim pnl As New Panel
+            pnl.Controls.Add(cmd)
+            frm.Controls.Add(pnl)
+            frm.Show()
+            cmd.PerformClick()
+            cmd.PerformClick()
+            gobjユーザー.ユーザーID = "other"
+            cmd.PerformClick()
+        End Using
+        Dim dt As DataTable = 検索("SELECT [a_jcd],[a_sqn],[a_frm],[a_process],[a_operation] FROM [senacclog] ORDER BY [a_jcd] DESC,[a_sqn]")
+        Assert.Equal(3, dt.Rows.Count)
+        Assert.Equal({"tester", "1", "frmテスト", "cmd実行", "操作"}, 行(dt.Rows(0)))
+        Assert.Equal({"tester", "2", "frmテスト", "cmd実行", "操作"}, 行(dt.Rows(1)))
+        Assert.Equal({"other", "1", "frmテスト", "cmd実行", "操作"}, 行(dt.Rows(2)))
+    End Sub
+
+    <Fact>
+    Public Sub ＥＸＥ実行は終了まで待ち実行できないときは理由を返す()
+        Dim strフォルダ As String = 開始()
+        Dim strExe As String = IO.Path.Combine(strフォルダ, "run.sh")
+        IO.File.WriteAllText(strExe, "#!/bin/sh" & vbLf & "sleep 1" & vbLf & "echo $1 > """ & strフォルダ & "/done.txt""" & vbLf)
+        Process.Start("chmod", "+x " & strExe).WaitForExit()
+        Dim strエラー As String = ""
+        Assert.True(mdlLib.ＥＸＥ実行(strExe, "ok", strエラー), strエラー)
+        Assert.Equal("ok", IO.File.ReadAllText(IO.Path.Combine(strフォルダ, "done.txt")).Trim())
+
+        Assert.False(mdlLib.ＥＸＥ実行(IO.Path.Combine(strフォルダ, "none.exe"), "", strエラー))
+        Assert.NotEqual("", strエラー)
+    End Sub
+
+    Private Shared Function 行(ByVal row As DataRow) As String()
+        Return Array.ConvertAll(row.ItemArray, Function(o) CStr(o))
+    End Function
+
+End Class
