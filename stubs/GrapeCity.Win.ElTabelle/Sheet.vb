@@ -57,6 +57,7 @@ Public Class Sheet
     Private mDisabledBackColor As Color = SystemColors.Control
     Private mEditType As EditType = EditType.Insert
     Private mUpdatingBars As Boolean
+    Private mScrollPending As Boolean
     Private WithEvents mVScroll As New VScrollBar()
     Private WithEvents mHScroll As New HScrollBar()
     Private WithEvents mTextEditor As New EditBox()
@@ -302,7 +303,10 @@ Public Class Sheet
         End Get
         Set(ByVal value As Boolean)
             mRedraw = value
-            If value Then LayoutChanged()
+            If value Then
+                LayoutChanged()
+                If mScrollPending Then EnsureVisible() : Invalidate()
+            End If
         End Set
     End Property
 
@@ -368,6 +372,7 @@ Public Class Sheet
     Public Sub EndInit() Implements ISupportInitialize.EndInit
         mInitializing = False
         LayoutChanged()
+        If mScrollPending Then EnsureVisible()
     End Sub
 
     Friend Sub CellsChanged()
@@ -521,7 +526,8 @@ Public Class Sheet
     End Sub
 
     Private Sub EnsureVisible()
-        If mActiveRow < 0 OrElse Not mRedraw Then Return
+        mScrollPending = Not mRedraw OrElse mInitializing
+        If mActiveRow < 0 OrElse mScrollPending Then Return
         UpdateScrollBars()
         Dim area As Rectangle = DataArea()
         If mActiveRow < mTopRow Then
