@@ -429,6 +429,11 @@ end_p:
                 '読込ログファイル内容を構造体に設定
                 Do Until blnEOF
                     blnret = .Read(strデータ, blnEOF)
+                    '項目(行番号まで)の足りないレコードは読めないレコードとする
+                    If blnret = True AndAlso blnEOF = False AndAlso strデータ.Length < 10 Then
+                        .エラー内容 = "項目が足りません。(" & strログファイル & ")"
+                        blnret = False
+                    End If
                     If blnret = False Then
                         strメッセージ = "閲覧詳細ログファイルの読み込みでエラーが発生しました。" & vbCrLf & _
                             .エラー内容
