@@ -562,7 +562,7 @@ Public Class frmホストデータ取り込み
                     ' Turns the combo index back into the date format string for the checks.
                     obj設定.str型 = mobjホストデータ管理.日付形式データ(CInt(elt設定(col.型, int行).Value)).日付形式
                 Else
-                    obj設定.str型 = elt設定(col.幅, int行).Text
+                    obj設定.str型 = elt設定(col.型, int行).Text
                 End If
                 'Until
                 obj設定.str幅 = elt設定(col.幅, int行).Text
@@ -932,6 +932,8 @@ Public Class frmホストデータ取り込み
         'テキスト取込再実行しない場合も多いため、初期化しておく
         strメッセージ = ""
         strエラーメッセージ = ""
+        ' A cancel of an earlier run must not skip the ledger step of this one.
+        mbln取込中止 = False
 
         If chkテキスト取込.Checked Then
             ' Here the second argument collects per-row and transaction messages, and the third

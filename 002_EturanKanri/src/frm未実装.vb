@@ -5,7 +5,6 @@ Public Class frm申出一覧 : Inherits frmベース : End Class
 Public Class frmレイアウト設定 : Inherits frmベース : End Class
 Public Class frm項目名登録 : Inherits frmベース : End Class
 Public Class frm詳細設定 : Inherits frmベース : End Class
-Public Class frmホストデータ取り込み : Inherits frmベース : End Class
 Public Class frm名簿データ削除 : Inherits frmベース : End Class
 Public Class frm名簿登録日変更 : Inherits frmベース : End Class
 Public Class frm名簿データ参照 : Inherits frmベース : End Class
