@@ -253,7 +253,7 @@ Public Class Cホスト項目設定管理
             Next
         Next
 
-        If obj異動事由 IsNot Nothing AndAlso mstＤＢ登録.異動区分 Is Nothing AndAlso blnテキスト有効 Then
+        If obj異動事由 IsNot Nothing AndAlso mstＤＢ登録.異動区分 Is Nothing Then
             lstエラー.Add(New st取込エラー With {.int項目位置 = obj異動事由.int位置, .str項目名 = "異動事由", .strエラー内容 = "該当する異動事由がありません。(" & str異動事由 & ")"})
             blnテキスト有効 = False
         End If

@@ -13,17 +13,17 @@ Partial Class frm取込データ参照
         '
         'lbl状態
         '
+        Me.lbl状態.AutoSize = True
         Me.lbl状態.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!)
         Me.lbl状態.Location = New System.Drawing.Point(12, 12)
         Me.lbl状態.Name = "lbl状態"
-        Me.lbl状態.Size = New System.Drawing.Size(300, 20)
         '
         'lbl件数
         '
+        Me.lbl件数.AutoSize = True
         Me.lbl件数.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!)
-        Me.lbl件数.Location = New System.Drawing.Point(12, 38)
+        Me.lbl件数.Location = New System.Drawing.Point(12, 40)
         Me.lbl件数.Name = "lbl件数"
-        Me.lbl件数.Size = New System.Drawing.Size(640, 20)
         '
         'dgv取込データ
         '

@@ -72,7 +72,7 @@ Public Class frm取込データ参照
     End Sub
 
     Public Sub エラー件数表示(ByVal int登録件数 As Integer, ByVal intエラー件数 As Integer, ByVal int有効件数 As Integer)
-        lbl件数.Text = "読み込み " & mint読み込み件数 & " 件　登録 " & int登録件数 & " 件　エラー " & intエラー件数 & " 件(うち有効 " & int有効件数 & " 件)"
+        lbl件数.Text = "読み込み " & mint読み込み件数 & " 件　正常 " & int登録件数 & " 件　エラー " & intエラー件数 & " 件(うち有効 " & int有効件数 & " 件)"
         '中止ボタンを受け付ける
         Application.DoEvents()
     End Sub
