@@ -287,8 +287,8 @@ Public Class Cホスト項目設定管理
     Private Sub 項目値設定(ByVal str項目CD As String, ByVal str値 As String)
         With mstＤＢ登録
             Select Case str項目CD
-                Case "001" : .個人番号 = str値
-                Case "002" : .台帳番号 = str値
+                Case "001" : .台帳番号 = str値
+                Case "002" : .台帳ＤＢ番号 = str値
                 Case "011" : .投票区コード = str値
                 Case "012" : .簿冊番号 = str値
                 Case "013" : .頁番号 = str値

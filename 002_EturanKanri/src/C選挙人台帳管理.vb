@@ -9,8 +9,8 @@ Public Class C選挙人台帳管理
     ''' 異動区分は異動のとき 1:追加 2:変更 3:削除
     ''' </summary>
     Public Structure st選挙人
+        Dim 台帳ＤＢ番号 As String
         Dim 台帳番号 As String
-        Dim 個人番号 As String
         Dim 投票区コード As String
         Dim 簿冊番号 As String
         Dim 頁番号 As String
@@ -41,8 +41,8 @@ Public Class C選挙人台帳管理
 
     Private mint連番 As Integer = 0          '仮登録の連番(0:まだ仮選挙人台帳を空にしていない)
 
-    Private Const 列名 As String = "[個人番号], [投票区コード], [簿冊番号], [頁番号], [行番号], [氏名], [カナ], [住所１], [住所２], [性別], [生年月日], [１１条フラグ], [ＤＶフラグ], [抹消フラグ], [転出フラグ], [初回登録フラグ]"
-    Private Const 値名 As String = "@個人番号, @投票区コード, @簿冊番号, @頁番号, @行番号, @氏名, @カナ, @住所１, @住所２, @性別, @生年月日, @１１条フラグ, @ＤＶフラグ, @抹消フラグ, @転出フラグ, @初回登録フラグ"
+    Private Const 列名 As String = "[台帳番号], [投票区コード], [簿冊番号], [頁番号], [行番号], [氏名], [カナ], [住所１], [住所２], [性別], [生年月日], [１１条フラグ], [ＤＶフラグ], [抹消フラグ], [転出フラグ], [初回登録フラグ]"
+    Private Const 値名 As String = "@台帳番号, @投票区コード, @簿冊番号, @頁番号, @行番号, @氏名, @カナ, @住所１, @住所２, @性別, @生年月日, @１１条フラグ, @ＤＶフラグ, @抹消フラグ, @転出フラグ, @初回登録フラグ"
 
     '------------------------------------------------------------------------------------------------
     '名簿閲覧ＤＢ台帳データ存在チェック:仮登録したまま台帳にしていないデータがあるか
@@ -55,27 +55,27 @@ Public Class C選挙人台帳管理
     End Function
 
     '------------------------------------------------------------------------------------------------
-    '名簿登録日指定台帳ＤＢ番号取得:名簿登録日の台帳番号(台帳がないときは"")
+    '名簿登録日指定台帳ＤＢ番号取得:名簿登録日の台帳ＤＢ番号(台帳がないときは"")
     '------------------------------------------------------------------------------------------------
-    Public Function 名簿登録日指定台帳ＤＢ番号取得(ByVal str名簿登録日 As String, ByRef str台帳番号 As String) As Boolean
+    Public Function 名簿登録日指定台帳ＤＢ番号取得(ByVal str名簿登録日 As String, ByRef str台帳ＤＢ番号 As String) As Boolean
         Dim dt As DataTable = Nothing
         Dim dte As Date
-        str台帳番号 = ""
+        str台帳ＤＢ番号 = ""
         If C日付.TryParse(str名簿登録日, dte) = False Then
             エラー内容 = "名簿登録日が日付ではありません。(" & str名簿登録日 & ")"
             Return False
         End If
-        If SQL検索("SELECT [台帳番号] FROM [名簿登録状況] WHERE [名簿登録日] = @名簿登録日", dt, "@名簿登録日", dte.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture)) = False Then
+        If SQL検索("SELECT [台帳ＤＢ番号] FROM [名簿登録状況] WHERE [名簿登録日] = @名簿登録日", dt, "@名簿登録日", dte.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture)) = False Then
             Return False
         End If
-        If dt.Rows.Count > 0 Then str台帳番号 = CStr(dt.Rows(0)("台帳番号"))
+        If dt.Rows.Count > 0 Then str台帳ＤＢ番号 = CStr(dt.Rows(0)("台帳ＤＢ番号"))
         Return True
     End Function
 
     '------------------------------------------------------------------------------------------------
     '選挙人台帳登録:1人分を登録する(トランザクションの中で呼ぶ)
     '新規:仮選挙人台帳に追加する(このインスタンスの最初の登録で前の仮登録を消す)
-    '異動:台帳番号(ないときは最新の台帳)の台帳に異動区分の追加・変更・削除を行う
+    '異動:台帳ＤＢ番号(ないときは最新の台帳)の台帳に異動区分の追加・変更・削除を行う
     '戻り値:False=登録しなかった。okDB更新=Trueならこのデータだけの誤り(エラー内容に理由)
     '------------------------------------------------------------------------------------------------
     Public Function 選挙人台帳登録(ByVal st As st選挙人, ByVal bln異動 As Boolean, ByRef okDB更新 As Boolean) As Boolean
@@ -85,7 +85,7 @@ Public Class C選挙人台帳管理
             str理由 = "追加には投票区コードと氏名が必要です。"
         End If
         If str理由 <> "" Then
-            エラー内容 = "個人番号 " & st.個人番号 & ":" & str理由
+            エラー内容 = "台帳番号 " & st.台帳番号 & ":" & str理由
             okDB更新 = True
             Return False
         End If
@@ -94,9 +94,9 @@ Public Class C選挙人台帳管理
         If mint連番 = 0 Then
             If SQL実行("DELETE FROM [仮選挙人台帳]") = False Then Return False
         End If
-        Select Case 件数(New DataTable, "SELECT COUNT(*) AS [件数] FROM [仮選挙人台帳] WHERE [個人番号] = @個人番号", "@個人番号", st.個人番号)
+        Select Case 件数(New DataTable, "SELECT COUNT(*) AS [件数] FROM [仮選挙人台帳] WHERE [台帳番号] = @台帳番号", "@台帳番号", st.台帳番号)
             Case -1 : Return False
-            Case Is > 0 : Return 件数エラー("個人番号 " & st.個人番号 & ":個人番号が重複しています。", okDB更新)
+            Case Is > 0 : Return 件数エラー("台帳番号 " & st.台帳番号 & ":台帳番号が重複しています。", okDB更新)
         End Select
         Call フラグ既定値(st)
         mint連番 += 1
@@ -106,55 +106,55 @@ Public Class C選挙人台帳管理
     '異動の登録
     Private Function 異動登録(ByVal st As st選挙人, ByRef okDB更新 As Boolean) As Boolean
         Dim dt As DataTable = Nothing
-        Dim int台帳番号 As Integer
-        If st.台帳番号 & "" <> "" Then
-            int台帳番号 = CInt(st.台帳番号)
-            Select Case 件数(dt, "SELECT COUNT(*) AS [件数] FROM [名簿登録状況] WHERE [台帳番号] = @台帳番号", "@台帳番号", int台帳番号)
+        Dim int台帳ＤＢ番号 As Integer
+        If st.台帳ＤＢ番号 & "" <> "" Then
+            int台帳ＤＢ番号 = CInt(st.台帳ＤＢ番号)
+            Select Case 件数(dt, "SELECT COUNT(*) AS [件数] FROM [名簿登録状況] WHERE [台帳ＤＢ番号] = @台帳ＤＢ番号", "@台帳ＤＢ番号", int台帳ＤＢ番号)
                 Case -1 : Return False
-                Case 0 : Return 件数エラー("個人番号 " & st.個人番号 & ":台帳番号 " & st.台帳番号 & " の台帳がありません。", okDB更新)
+                Case 0 : Return 件数エラー("台帳番号 " & st.台帳番号 & ":台帳ＤＢ番号 " & st.台帳ＤＢ番号 & " の台帳がありません。", okDB更新)
             End Select
         Else
-            If SQL検索("SELECT [台帳番号] FROM [名簿登録状況] ORDER BY [名簿登録日] DESC, [台帳番号] DESC", dt) = False Then Return False
+            If SQL検索("SELECT [台帳ＤＢ番号] FROM [名簿登録状況] ORDER BY [名簿登録日] DESC, [台帳ＤＢ番号] DESC", dt) = False Then Return False
             If dt.Rows.Count = 0 Then
                 エラー内容 = "異動を登録する台帳がありません。"
                 Return False
             End If
-            int台帳番号 = CInt(dt.Rows(0)("台帳番号"))
+            int台帳ＤＢ番号 = CInt(dt.Rows(0)("台帳ＤＢ番号"))
         End If
 
-        Dim int件数 As Integer = 件数(dt, "SELECT COUNT(*) AS [件数] FROM [選挙人台帳] WHERE [台帳番号] = @台帳番号 AND [個人番号] = @個人番号", "@台帳番号", int台帳番号, "@個人番号", st.個人番号)
+        Dim int件数 As Integer = 件数(dt, "SELECT COUNT(*) AS [件数] FROM [選挙人台帳] WHERE [台帳ＤＢ番号] = @台帳ＤＢ番号 AND [台帳番号] = @台帳番号", "@台帳ＤＢ番号", int台帳ＤＢ番号, "@台帳番号", st.台帳番号)
         If int件数 = -1 Then Return False
         If (st.異動区分 = "1") = (int件数 <> 0) Then
-            Return 件数エラー("個人番号 " & st.個人番号 & ":" & If(int件数 <> 0, "台帳に既にあるため追加できません。", "台帳にないため異動できません。"), okDB更新)
+            Return 件数エラー("台帳番号 " & st.台帳番号 & ":" & If(int件数 <> 0, "台帳に既にあるため追加できません。", "台帳にないため異動できません。"), okDB更新)
         End If
 
         Select Case st.異動区分
             Case "1"
                 '頁・行がないときは投票区・簿冊の最後の頁の次の行(１頁行数を超えるときは次の頁)にする
-                If st.頁番号 & "" = "" AndAlso Not 追加位置取得(int台帳番号, st) Then Return False
+                If st.頁番号 & "" = "" AndAlso Not 追加位置取得(int台帳ＤＢ番号, st) Then Return False
                 Call フラグ既定値(st)
                 If st.初回登録フラグ Is Nothing Then
-                    int件数 = 件数(dt, "SELECT COUNT(*) AS [件数] FROM [選挙人台帳] WHERE [個人番号] = @個人番号", "@個人番号", st.個人番号)
+                    int件数 = 件数(dt, "SELECT COUNT(*) AS [件数] FROM [選挙人台帳] WHERE [台帳番号] = @台帳番号", "@台帳番号", st.台帳番号)
                     If int件数 = -1 Then Return False
                     st.初回登録フラグ = If(int件数 = 0, "1", "0")
                 End If
-                Return SQL実行("INSERT INTO [選挙人台帳] ([台帳番号], " & 列名 & ") VALUES (@台帳番号, " & 値名 & ")", パラメータ(st, "@台帳番号", int台帳番号))
+                Return SQL実行("INSERT INTO [選挙人台帳] ([台帳ＤＢ番号], " & 列名 & ") VALUES (@台帳ＤＢ番号, " & 値名 & ")", パラメータ(st, "@台帳ＤＢ番号", int台帳ＤＢ番号))
             Case "3"
-                Return SQL実行("DELETE FROM [選挙人台帳] WHERE [台帳番号] = @台帳番号 AND [個人番号] = @個人番号", "@台帳番号", int台帳番号, "@個人番号", st.個人番号)
+                Return SQL実行("DELETE FROM [選挙人台帳] WHERE [台帳ＤＢ番号] = @台帳ＤＢ番号 AND [台帳番号] = @台帳番号", "@台帳ＤＢ番号", int台帳ＤＢ番号, "@台帳番号", st.台帳番号)
             Case Else
                 '取り込んだ項目(Nothingでない項目)だけを変える
-                Dim objパラメータ() As Object = パラメータ(st, "@台帳番号", int台帳番号)
+                Dim objパラメータ() As Object = パラメータ(st, "@台帳ＤＢ番号", int台帳ＤＢ番号)
                 Dim strSet As String = ""
                 For i As Integer = 4 To objパラメータ.Length - 1 Step 2
                     If objパラメータ(i + 1) IsNot Nothing Then strSet &= ", [" & CStr(objパラメータ(i)).Substring(1) & "] = " & CStr(objパラメータ(i))
                 Next
                 If strSet = "" Then Return True
-                Return SQL実行("UPDATE [選挙人台帳] SET " & strSet.Substring(2) & " WHERE [台帳番号] = @台帳番号 AND [個人番号] = @個人番号", objパラメータ)
+                Return SQL実行("UPDATE [選挙人台帳] SET " & strSet.Substring(2) & " WHERE [台帳ＤＢ番号] = @台帳ＤＢ番号 AND [台帳番号] = @台帳番号", objパラメータ)
         End Select
     End Function
 
     '追加する選挙人の頁・行
-    Private Function 追加位置取得(ByVal int台帳番号 As Integer, ByRef st As st選挙人) As Boolean
+    Private Function 追加位置取得(ByVal int台帳ＤＢ番号 As Integer, ByRef st As st選挙人) As Boolean
         Dim dt As DataTable = Nothing
         Dim int行数 As Integer = 0
         Dim obj詳細設定 As New C詳細設定管理
@@ -163,8 +163,8 @@ Public Class C選挙人台帳管理
             Return False
         End If
         Integer.TryParse(obj詳細設定.名簿データ１頁行数, int行数)
-        If SQL検索("SELECT [頁番号], [行番号] FROM [選挙人台帳] WHERE [台帳番号] = @台帳番号 AND ISNULL([投票区コード], '') = @投票区コード AND ISNULL([簿冊番号], '') = @簿冊番号 ORDER BY [頁番号] DESC, [行番号] DESC",
-                   dt, "@台帳番号", int台帳番号, "@投票区コード", st.投票区コード & "", "@簿冊番号", st.簿冊番号 & "") = False Then
+        If SQL検索("SELECT [頁番号], [行番号] FROM [選挙人台帳] WHERE [台帳ＤＢ番号] = @台帳ＤＢ番号 AND ISNULL([投票区コード], '') = @投票区コード AND ISNULL([簿冊番号], '') = @簿冊番号 ORDER BY [頁番号] DESC, [行番号] DESC",
+                   dt, "@台帳ＤＢ番号", int台帳ＤＢ番号, "@投票区コード", st.投票区コード & "", "@簿冊番号", st.簿冊番号 & "") = False Then
             Return False
         End If
         Dim int頁 As Integer = 1
@@ -229,15 +229,15 @@ Public Class C選挙人台帳管理
                 エラー内容 = "名簿登録日 " & str名簿登録日 & " の台帳は既に登録済です。"
                 Return False
         End Select
-        If SQL検索("SELECT ISNULL(MAX([台帳番号]), 0) + 1 AS [台帳番号] FROM [名簿登録状況]", dt) = False Then Return False
-        Dim int台帳番号 As Integer = CInt(dt.Rows(0)("台帳番号"))
+        If SQL検索("SELECT ISNULL(MAX([台帳ＤＢ番号]), 0) + 1 AS [台帳ＤＢ番号] FROM [名簿登録状況]", dt) = False Then Return False
+        Dim int台帳ＤＢ番号 As Integer = CInt(dt.Rows(0)("台帳ＤＢ番号"))
 
         '前の台帳にいる人(初回登録フラグの判定)
         Dim obj登録済 As New HashSet(Of String)
         If bln初回登録フラグ自動 Then
-            If SQL検索("SELECT DISTINCT [個人番号] FROM [選挙人台帳]", dt) = False Then Return False
+            If SQL検索("SELECT DISTINCT [台帳番号] FROM [選挙人台帳]", dt) = False Then Return False
             For Each row As DataRow In dt.Rows
-                obj登録済.Add(CStr(row("個人番号")))
+                obj登録済.Add(CStr(row("台帳番号")))
             Next
         End If
 
@@ -262,17 +262,17 @@ Public Class C選挙人台帳管理
                 st.行番号 = If(bln頁番号自動, int順 Mod int行数, int順) + 1 & ""
             End If
             If bln初回登録フラグ自動 OrElse st.初回登録フラグ = "" Then
-                st.初回登録フラグ = If(obj登録済.Contains(st.個人番号), "0", "1")
+                st.初回登録フラグ = If(obj登録済.Contains(st.台帳番号), "0", "1")
             End If
-            If SQL実行("INSERT INTO [選挙人台帳] ([台帳番号], " & 列名 & ") VALUES (@台帳番号, " & 値名 & ")", パラメータ(st, "@台帳番号", int台帳番号)) = False Then
+            If SQL実行("INSERT INTO [選挙人台帳] ([台帳ＤＢ番号], " & 列名 & ") VALUES (@台帳ＤＢ番号, " & 値名 & ")", パラメータ(st, "@台帳ＤＢ番号", int台帳ＤＢ番号)) = False Then
                 Return False
             End If
         Next
         mstr処理時間 &= Now.ToString() & " 台帳登録 " & dt.Rows.Count & " 件" & vbCrLf
 
         With st名簿登録状況
-            If SQL実行("INSERT INTO [名簿登録状況] ([台帳番号], [名簿登録日], [登録区分], [取り込み元]) VALUES (@台帳番号, @名簿登録日, @登録区分, @取り込み元)",
-                       "@台帳番号", int台帳番号, "@名簿登録日", str名簿登録日, "@登録区分", .登録区分, "@取り込み元", .取り込み元) = False Then
+            If SQL実行("INSERT INTO [名簿登録状況] ([台帳ＤＢ番号], [名簿登録日], [登録区分], [取り込み元]) VALUES (@台帳ＤＢ番号, @名簿登録日, @登録区分, @取り込み元)",
+                       "@台帳ＤＢ番号", int台帳ＤＢ番号, "@名簿登録日", str名簿登録日, "@登録区分", .登録区分, "@取り込み元", .取り込み元) = False Then
                 Return False
             End If
         End With
@@ -285,8 +285,8 @@ Public Class C選挙人台帳管理
     '1人分のデータの誤り(""=なし)
     Private Shared Function データチェック(ByVal st As st選挙人) As String
         Dim int As Integer
-        If st.個人番号 & "" = "" Then Return "個人番号がありません。"
-        If st.台帳番号 & "" <> "" AndAlso Not Integer.TryParse(st.台帳番号, int) Then Return "台帳番号が数字ではありません。(" & st.台帳番号 & ")"
+        If st.台帳番号 & "" = "" Then Return "台帳番号がありません。"
+        If st.台帳ＤＢ番号 & "" <> "" AndAlso Not Integer.TryParse(st.台帳ＤＢ番号, int) Then Return "台帳ＤＢ番号が数字ではありません。(" & st.台帳ＤＢ番号 & ")"
         If st.頁番号 & "" <> "" AndAlso Not Integer.TryParse(st.頁番号, int) Then Return "頁番号が数字ではありません。(" & st.頁番号 & ")"
         If st.行番号 & "" <> "" AndAlso Not Integer.TryParse(st.行番号, int) Then Return "行番号が数字ではありません。(" & st.行番号 & ")"
         Return ""
@@ -316,7 +316,7 @@ Public Class C選挙人台帳管理
     '列の値のパラメータ(先頭にキーのパラメータ、頁・行は数値、""はNULL)
     Private Shared Function パラメータ(ByVal st As st選挙人, ByVal strキー As String, ByVal objキー As Object) As Object()
         With st
-            Return New Object() {strキー, objキー, "@個人番号", .個人番号, "@投票区コード", .投票区コード, "@簿冊番号", .簿冊番号,
+            Return New Object() {strキー, objキー, "@台帳番号", .台帳番号, "@投票区コード", .投票区コード, "@簿冊番号", .簿冊番号,
                 "@頁番号", 数値(.頁番号), "@行番号", 数値(.行番号), "@氏名", .氏名, "@カナ", .カナ, "@住所１", .住所１, "@住所２", .住所２,
                 "@性別", .性別, "@生年月日", .生年月日, "@１１条フラグ", .第１１条フラグ, "@ＤＶフラグ", .ＤＶフラグ, "@抹消フラグ", .抹消フラグ,
                 "@転出フラグ", .転出フラグ, "@初回登録フラグ", .初回登録フラグ}
@@ -332,7 +332,7 @@ Public Class C選挙人台帳管理
     Private Shared Function 行から選挙人(ByVal row As DataRow) As st選挙人
         Dim st As New st選挙人
         With st
-            .個人番号 = 文字列(row("個人番号")) : .投票区コード = 文字列(row("投票区コード")) : .簿冊番号 = 文字列(row("簿冊番号"))
+            .台帳番号 = 文字列(row("台帳番号")) : .投票区コード = 文字列(row("投票区コード")) : .簿冊番号 = 文字列(row("簿冊番号"))
             .頁番号 = 文字列(row("頁番号")) : .行番号 = 文字列(row("行番号")) : .氏名 = 文字列(row("氏名")) : .カナ = 文字列(row("カナ"))
             .住所１ = 文字列(row("住所１")) : .住所２ = 文字列(row("住所２")) : .性別 = 文字列(row("性別")) : .生年月日 = 文字列(row("生年月日"))
             .第１１条フラグ = 文字列(row("１１条フラグ")) : .ＤＶフラグ = 文字列(row("ＤＶフラグ")) : .抹消フラグ = 文字列(row("抹消フラグ"))

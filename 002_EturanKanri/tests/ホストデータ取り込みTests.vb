@@ -5,10 +5,10 @@ Imports System.Linq
 ''' </summary>
 Public Class ホストデータ取り込みTests
 
-    '新規の一覧の行:0 個人番号 1 投票区コード 2 簿冊番号 3 頁番号 5 氏名 10 生年月日 11 １１条 12 ＤＶ
+    '新規の一覧の行:0 台帳番号 1 投票区コード 2 簿冊番号 3 頁番号 5 氏名 10 生年月日 11 １１条 12 ＤＶ
     Private Const 先頭 As Integer = 6, 幅 As Integer = 7, 該当値 As Integer = 8, 型 As Integer = 5
 
-    '個人番号,投票区コード,簿冊番号,氏名,生年月日,状態(1:11条 2:ＤＶ)のCSVを読む画面
+    '台帳番号,投票区コード,簿冊番号,氏名,生年月日,状態(1:11条 2:ＤＶ)のCSVを読む画面
     Private Function 画面(ByVal strファイル As String) As frmホストデータ取り込み
         Dim frm As New frmホストデータ取り込み
         frm.Show()
@@ -87,7 +87,7 @@ Public Class ホストデータ取り込みTests
             frm.cmd試食.PerformClick()
             Assert.Equal("指定ファイルの試食を完了しました。", 表示メッセージ(1))
             Dim frm参照 As frm取込データ参照 = CType(frm.OwnedForms(0), frm取込データ参照)
-            Assert.Equal({"個人番号", "投票区コード", "氏名", "生年月日"}, frm参照.項目名データ)
+            Assert.Equal({"台帳番号", "投票区コード", "氏名", "生年月日"}, frm参照.項目名データ)
             Dim dgv As DataGridView = frm参照.dgv取込データ
             Assert.Equal(2, dgv.Rows.Count)
             Assert.Equal({"2", "正常", "0002  ", "02", "鈴木　花子", "4020100", ""}, Enumerable.Range(0, 7).Select(Function(i) CStr(dgv.Rows(1).Cells(i).Value)).ToArray())
@@ -123,11 +123,11 @@ Public Class ホストデータ取り込みTests
             メッセージ応答()
             frm.cmd取り込み.PerformClick()
         End Using
-        Assert.Equal({"1,2024/04/01,1,01", "2,2024/10/01,1,01"}, 行(検索("SELECT * FROM [名簿登録状況] ORDER BY [台帳番号]")))
+        Assert.Equal({"1,2024/04/01,1,01", "2,2024/10/01,1,01"}, 行(検索("SELECT * FROM [名簿登録状況] ORDER BY [台帳ＤＢ番号]")))
         Assert.Equal({"1,1,01,1,1,1,山田,1980/01/01,1,0,0,0,1", "1,3,01,1,1,2,佐藤,1982/03/03,0,1,0,0,1", "1,4,01,1,2,1,田中,1983/04/04,0,0,0,0,1",
                       "1,2,02,1,1,1,鈴木,1981/02/02,0,0,0,0,1"},
-                     行(検索("SELECT [台帳番号],[個人番号],[投票区コード],[簿冊番号],[頁番号],[行番号],[氏名],[生年月日],[１１条フラグ],[ＤＶフラグ],[抹消フラグ],[転出フラグ],[初回登録フラグ] FROM [選挙人台帳] WHERE [台帳番号]=1 ORDER BY [投票区コード],[頁番号],[行番号]")))
-        Assert.Equal({"0"}, 行(検索("SELECT DISTINCT [初回登録フラグ] FROM [選挙人台帳] WHERE [台帳番号]=2")))
+                     行(検索("SELECT [台帳ＤＢ番号],[台帳番号],[投票区コード],[簿冊番号],[頁番号],[行番号],[氏名],[生年月日],[１１条フラグ],[ＤＶフラグ],[抹消フラグ],[転出フラグ],[初回登録フラグ] FROM [選挙人台帳] WHERE [台帳ＤＢ番号]=1 ORDER BY [投票区コード],[頁番号],[行番号]")))
+        Assert.Equal({"0"}, 行(検索("SELECT DISTINCT [初回登録フラグ] FROM [選挙人台帳] WHERE [台帳ＤＢ番号]=2")))
         Assert.Equal(0, 検索("SELECT * FROM [仮選挙人台帳]").Rows.Count)
         Assert.Equal(0, 未応答数)
     End Sub
@@ -144,7 +144,7 @@ Public Class ホストデータ取り込みTests
             frm.optデータ種別_異動.Checked = True
             Assert.Equal("異動事由(追加)", frm.elt設定(4, 16).Text)
             Assert.False(frm.chk台帳ＤＢ登録.Enabled)
-            '異動事由,個人番号,氏名,状態(3:抹消),投票区コード
+            '異動事由,台帳番号,氏名,状態(3:抹消),投票区コード
             frm.txtデータファイル.Text = ファイル(strフォルダ, "b.csv", "A,3,佐藤,,02", "C,1,山田一,3,01", "D,2,,,", "C,9,なし,,01")
             For Each s As String In {"1:2", "2:5", "6:3", "14:4:3", "16:1:A", "17:1:C", "18:1:D"}
                 Dim str() As String = s.Split(":"c)
@@ -154,37 +154,37 @@ Public Class ホストデータ取り込みTests
             メッセージ応答(DialogResult.Yes)
             メッセージ応答()
             frm.cmd取り込み.PerformClick()
-            Assert.Contains("個人番号 9:台帳にないため異動できません。", 表示メッセージ(3))
+            Assert.Contains("台帳番号 9:台帳にないため異動できません。", 表示メッセージ(3))
         End Using
-        Assert.Equal({"1,01,1,1,山田一,1", "3,02,1,1,佐藤,0"}, 行(検索("SELECT [個人番号],[投票区コード],[頁番号],[行番号],[氏名],[抹消フラグ] FROM [選挙人台帳] ORDER BY [個人番号]")))
+        Assert.Equal({"1,01,1,1,山田一,1", "3,02,1,1,佐藤,0"}, 行(検索("SELECT [台帳番号],[投票区コード],[頁番号],[行番号],[氏名],[抹消フラグ] FROM [選挙人台帳] ORDER BY [台帳番号]")))
         Assert.Equal(0, 未応答数)
     End Sub
 
     <Fact>
-    Public Sub 異動の追加は頁と行を最後の次にし台帳番号の台帳に行う()
+    Public Sub 異動の追加は頁と行を最後の次にし台帳ＤＢ番号の台帳に行う()
         開始()
         詳細設定("2", "0")
         Dim obj As New C選挙人台帳管理
         Dim blnDB As Boolean
-        Dim st As New C選挙人台帳管理.st選挙人 With {.個人番号 = "1", .投票区コード = "01", .氏名 = "山田"}
+        Dim st As New C選挙人台帳管理.st選挙人 With {.台帳番号 = "1", .投票区コード = "01", .氏名 = "山田"}
         Assert.True(obj.BeginTrans())
-        For Each str個人番号 As String In {"1", "2"}
-            st.個人番号 = str個人番号
+        For Each str台帳番号 As String In {"1", "2"}
+            st.台帳番号 = str台帳番号
             Assert.True(obj.選挙人台帳登録(st, False, blnDB))
         Next
         Assert.True(obj.CommitTrans())
         Assert.True(obj.台帳ＤＢ登録(True, True, New C選挙人台帳管理.st名簿登録状況 With {.名簿登録日 = "2024/04/01", .登録区分 = "1", .取り込み元 = "01"}))
-        Dim str台帳番号 As String = ""
-        Assert.True(obj.名簿登録日指定台帳ＤＢ番号取得("令和6年4月1日", str台帳番号))
-        Assert.Equal("1", str台帳番号)
+        Dim str台帳ＤＢ番号 As String = ""
+        Assert.True(obj.名簿登録日指定台帳ＤＢ番号取得("令和6年4月1日", str台帳ＤＢ番号))
+        Assert.Equal("1", str台帳ＤＢ番号)
 
-        st = New C選挙人台帳管理.st選挙人 With {.台帳番号 = "1", .個人番号 = "3", .投票区コード = "01", .氏名 = "佐藤", .異動区分 = "1"}
+        st = New C選挙人台帳管理.st選挙人 With {.台帳ＤＢ番号 = "1", .台帳番号 = "3", .投票区コード = "01", .氏名 = "佐藤", .異動区分 = "1"}
         Assert.True(obj.選挙人台帳登録(st, True, blnDB))
-        st.台帳番号 = "5"
+        st.台帳ＤＢ番号 = "5"
         blnDB = False
         Assert.False(obj.選挙人台帳登録(st, True, blnDB))
         Assert.True(blnDB)
-        Assert.Equal({"1,1,1,1", "2,1,2,1", "3,2,1,1"}, 行(検索("SELECT [個人番号],[頁番号],[行番号],[初回登録フラグ] FROM [選挙人台帳] ORDER BY [個人番号]")))
+        Assert.Equal({"1,1,1,1", "2,1,2,1", "3,2,1,1"}, 行(検索("SELECT [台帳番号],[頁番号],[行番号],[初回登録フラグ] FROM [選挙人台帳] ORDER BY [台帳番号]")))
     End Sub
 
     <Fact>
@@ -292,7 +292,7 @@ Public Class ホストデータ取り込みTests
 
         Assert.True(obj.取込データ識別({" 1 ", "12", "R060401", "東京都港区芝1　ABC101", "2", "D"}, stエラー, bln有効))
         With obj.ＤＢ登録データ
-            Assert.Equal({"1", "12", "2024/04/01", "東京都港区芝1", "ABC101", "0", "1", "3"}, { .個人番号, .頁番号, .生年月日, .住所１, .住所２, .第１１条フラグ, .ＤＶフラグ, .異動区分})
+            Assert.Equal({"1", "12", "2024/04/01", "東京都港区芝1", "ABC101", "0", "1", "3"}, { .台帳番号, .頁番号, .生年月日, .住所１, .住所２, .第１１条フラグ, .ＤＶフラグ, .異動区分})
             Assert.Null(.氏名)
         End With
         Assert.Empty(stエラー)
@@ -328,7 +328,7 @@ Public Class ホストデータ取り込みTests
 
     <Fact>
     Public Sub Import_Compulsoryで誤りのあるデータの扱いが変わる()
-        'データ:正常、必須でない頁番号の誤り(有効)、必須の個人番号がない、正常
+        'データ:正常、必須でない頁番号の誤り(有効)、必須の台帳番号がない、正常
         For Each str設定 As String In {"", "1", "2"}
             Dim strフォルダ As String = 開始(True, "Import_Compulsory=" & str設定)
             Dim strファイル As String = ファイル(strフォルダ, "a.csv", "1,01,1,山田,,,1", ",01,1,鈴木,,,2", "3,01,1,佐藤,,,x", "4,01,1,田中,,,4")
@@ -341,7 +341,7 @@ Public Class ホストデータ取り込みTests
                 Assert.StartsWith("「台帳作成」がチェックされていないため", 表示メッセージ(0))
                 Assert.Contains(If(str設定 = "", "エラーのデータが 1 件", "エラーのデータが 2 件"), 表示メッセージ(1))
             End Using
-            Dim dt As DataTable = 検索("SELECT [個人番号],[頁番号] FROM [仮選挙人台帳] ORDER BY [連番]")
+            Dim dt As DataTable = 検索("SELECT [台帳番号],[頁番号] FROM [仮選挙人台帳] ORDER BY [連番]")
             Assert.Equal(If(str設定 = "", New String() {}, If(str設定 = "1", {"1,1", "4,4"}, {"1,1", "3,", "4,4"})), 行(dt))
             Assert.Equal(0, 未応答数)
         Next
@@ -376,7 +376,7 @@ Public Class ホストデータ取り込みTests
             メッセージ応答()
             frm.cmd取り込み.PerformClick()
             Assert.Equal("指定ファイルの取り込みを中止しました。", 表示メッセージ(3))
-            Assert.Equal({"1", "2"}, 行(検索("SELECT [個人番号] FROM [仮選挙人台帳] ORDER BY [連番]")))
+            Assert.Equal({"1", "2"}, 行(検索("SELECT [台帳番号] FROM [仮選挙人台帳] ORDER BY [連番]")))
 
             '前の仮登録から台帳を作る
             frm.chkテキスト取込.Checked = False
@@ -387,7 +387,7 @@ Public Class ホストデータ取り込みTests
             Assert.Equal("指定ファイルの取り込みを完了しました。", 表示メッセージ(5))
         End Using
         tmr.Dispose()
-        Assert.Equal({"1", "2"}, 行(検索("SELECT [個人番号] FROM [選挙人台帳] ORDER BY [個人番号]")))
+        Assert.Equal({"1", "2"}, 行(検索("SELECT [台帳番号] FROM [選挙人台帳] ORDER BY [台帳番号]")))
         Assert.Equal(0, 未応答数)
     End Sub
 
