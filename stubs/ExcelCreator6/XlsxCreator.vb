@@ -1,6 +1,6 @@
 ' Stand-in for the Excel workbook writer ExcelCreator 6 (outside library, not available here):
 ' only the members the program calls. It writes real workbooks through NPOI: .xlsx (XSSF), or
-' .xls (HSSF) when the file name ends in ".xls".
+' .xls (HSSF) when the file name ends in ".xls"; or a copy of a template workbook, in its format.
 Option Strict On
 
 Imports System.IO
@@ -17,6 +17,7 @@ Public Class XlsxCreator
 
     Private mBook As IWorkbook
     Private mFileName As String = ""
+    Private ReadOnly mWrapStyles As New Dictionary(Of String, ICellStyle)
 
     ''' <summary>0 after a call that succeeded; otherwise the error's number.</summary>
     Public Property ErrorNo As Integer
@@ -50,6 +51,26 @@ Public Class XlsxCreator
     End Function
 
     '-----------------------------------------------
+    ' Opens the workbook templateFile (left unchanged), to be saved by CloseBook(True) as fileName.
+    ' Returns 0, or -1 with ErrorNo and ErrorMessage set (a missing or unreadable template).
+    '-----------------------------------------------
+    Public Function OpenBook(ByVal fileName As String, ByVal templateFile As String) As Integer
+        CloseBook(False)
+        ClearError()
+        If String.IsNullOrEmpty(fileName) Then Return Fail(1, "No file name was given.")
+        Try
+            Using stream As New FileStream(LocalPath(templateFile), FileMode.Open, FileAccess.Read)
+                mBook = WorkbookFactory.Create(stream)
+            End Using
+            mFileName = LocalPath(fileName)
+            Return 0
+        Catch ex As Exception
+            mBook = Nothing
+            Return Fail(4, ex.Message)
+        End Try
+    End Function
+
+    '-----------------------------------------------
     ' The cell at column col, row row (both from 0) of the first sheet
     '-----------------------------------------------
     Public Function Pos(ByVal col As Integer, ByVal row As Integer) As XlsxCell
@@ -74,6 +95,7 @@ Public Class XlsxCreator
         Finally
             mBook.Close()
             mBook = Nothing
+            mWrapStyles.Clear()
         End Try
     End Sub
 
@@ -90,6 +112,18 @@ Public Class XlsxCreator
         Dim created As ICellStyle = mBook.CreateCellStyle()
         created.DataFormat = mBook.CreateDataFormat().GetFormat("yyyy/mm/dd")
         Return created
+    End Function
+
+    ' The style like style but with the given wrap, made once per workbook and style.
+    Friend Function WrapStyle(ByVal style As ICellStyle, ByVal wrap As Boolean) As ICellStyle
+        Dim key As String = style.Index & ":" & wrap
+        If Not mWrapStyles.ContainsKey(key) Then
+            Dim created As ICellStyle = mBook.CreateCellStyle()
+            created.CloneStyleFrom(style)
+            created.WrapText = wrap
+            mWrapStyles(key) = created
+        End If
+        Return mWrapStyles(key)
     End Function
 
     Private Sub ClearError()
@@ -174,6 +208,20 @@ Public Class XlsxCell
                 Case Else
                     c.SetCellValue(value.ToString())
             End Select
+        End Set
+    End Property
+
+    ''' <summary>Whether the cell's text wraps (shows its line breaks); the cell keeps the rest of
+    ''' its style.</summary>
+    Public Property WrapText As Boolean
+        Get
+            Dim c As ICell = Find()
+            Return c IsNot Nothing AndAlso c.CellStyle.WrapText
+        End Get
+        Set(ByVal value As Boolean)
+            Dim c As ICell = GetCell()
+            If c.CellStyle.WrapText = value Then Return
+            c.CellStyle = mCreator.WrapStyle(c.CellStyle, value)
         End Set
     End Property
 
