@@ -341,4 +341,96 @@ Public Class C選挙人台帳管理
         Return st
     End Function
 
+    '================================================================================================
+    '名簿データ参照・名簿登録日変更・名簿データ削除
+    '================================================================================================
+    ''' <summary>登録されている名簿(台帳)1件:台帳ＤＢ番号、名簿登録日(yyyy/MM/dd)、選挙人の件数</summary>
+    Public Structure st名簿
+        Dim 台帳ＤＢ番号 As String
+        Dim 名簿登録日 As String
+        Dim 件数 As Integer
+    End Structure
+
+    '------------------------------------------------------------------------------------------------
+    '名簿登録状況一覧:登録されている名簿を名簿登録日の新しい順に返す
+    '------------------------------------------------------------------------------------------------
+    Public Function 名簿登録状況一覧(ByRef ast名簿() As st名簿) As Boolean
+        Dim dt As DataTable = Nothing
+        ast名簿 = New st名簿(-1) {}
+        If SQL検索("SELECT S.[台帳ＤＢ番号], S.[名簿登録日], (SELECT COUNT(*) FROM [選挙人台帳] D WHERE D.[台帳ＤＢ番号] = S.[台帳ＤＢ番号]) AS [件数] FROM [名簿登録状況] S ORDER BY S.[名簿登録日] DESC", dt) = False Then
+            Return False
+        End If
+        ReDim ast名簿(dt.Rows.Count - 1)
+        For i As Integer = 0 To dt.Rows.Count - 1
+            With ast名簿(i)
+                .台帳ＤＢ番号 = 文字列(dt.Rows(i)("台帳ＤＢ番号"))
+                .名簿登録日 = 文字列(dt.Rows(i)("名簿登録日"))
+                .件数 = CInt(dt.Rows(i)("件数"))
+            End With
+        Next
+        Return True
+    End Function
+
+    '------------------------------------------------------------------------------------------------
+    '選挙人検索:台帳の選挙人を投票区・簿冊・頁(""は条件にしない)で検索し、投票区・簿冊・頁・行の順に返す
+    '------------------------------------------------------------------------------------------------
+    Public Function 選挙人検索(ByVal str台帳ＤＢ番号 As String, ByVal str投票区コード As String, ByVal str簿冊番号 As String, ByVal str頁番号 As String,
+                          ByRef ast選挙人() As st選挙人) As Boolean
+        Dim dt As DataTable = Nothing
+        Dim strSql As String = "SELECT " & 列名 & " FROM [選挙人台帳] WHERE [台帳ＤＢ番号] = @台帳ＤＢ番号"
+        ast選挙人 = New st選挙人(-1) {}
+        If str投票区コード <> "" Then strSql &= " AND [投票区コード] = @投票区コード"
+        If str簿冊番号 <> "" Then strSql &= " AND [簿冊番号] = @簿冊番号"
+        If str頁番号 <> "" Then strSql &= " AND [頁番号] = @頁番号"
+        strSql &= " ORDER BY [投票区コード], [簿冊番号], [頁番号], [行番号], [台帳番号]"
+        If SQL検索(strSql, dt, "@台帳ＤＢ番号", CInt(str台帳ＤＢ番号), "@投票区コード", str投票区コード, "@簿冊番号", str簿冊番号, "@頁番号", 数値(str頁番号)) = False Then
+            Return False
+        End If
+        ReDim ast選挙人(dt.Rows.Count - 1)
+        For i As Integer = 0 To dt.Rows.Count - 1
+            ast選挙人(i) = 行から選挙人(dt.Rows(i))
+            ast選挙人(i).台帳ＤＢ番号 = str台帳ＤＢ番号
+        Next
+        Return True
+    End Function
+
+    '------------------------------------------------------------------------------------------------
+    '名簿登録日変更:台帳の名簿登録日を変える(ほかの台帳にある名簿登録日には変えない)
+    '閲覧ログの閲覧抄本登録日は閲覧したときの記録なので変えない
+    '------------------------------------------------------------------------------------------------
+    Public Function 名簿登録日変更(ByVal str台帳ＤＢ番号 As String, ByVal str名簿登録日 As String) As Boolean
+        Dim dte As Date
+        If C日付.TryParse(str名簿登録日, dte) = False Then
+            エラー内容 = "名簿登録日が日付ではありません。(" & str名簿登録日 & ")"
+            Return False
+        End If
+        Dim str登録日 As String = dte.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture)
+        If SQL実行("UPDATE [名簿登録状況] SET [名簿登録日] = @名簿登録日 WHERE [台帳ＤＢ番号] = @台帳ＤＢ番号 AND NOT EXISTS (SELECT * FROM [名簿登録状況] S WHERE S.[名簿登録日] = @名簿登録日 AND S.[台帳ＤＢ番号] <> @台帳ＤＢ番号)",
+                   "@名簿登録日", str登録日, "@台帳ＤＢ番号", CInt(str台帳ＤＢ番号)) = False Then
+            Return False
+        End If
+        If mint処理件数 = 0 Then
+            エラー内容 = "名簿登録日 " & str登録日 & " の台帳は既に登録済か、変更する台帳がありません。"
+            Return False
+        End If
+        Return True
+    End Function
+
+    '------------------------------------------------------------------------------------------------
+    '名簿データ削除:台帳の選挙人と名簿登録状況を1つのトランザクションで削除する
+    '閲覧ログ(閲覧抄本登録日)は閲覧の記録なので削除しない
+    '------------------------------------------------------------------------------------------------
+    Public Function 名簿データ削除(ByVal str台帳ＤＢ番号 As String) As Boolean
+        Dim int台帳ＤＢ番号 As Integer = CInt(str台帳ＤＢ番号)
+        If BeginTrans() = False Then Return False
+        If SQL実行("DELETE FROM [選挙人台帳] WHERE [台帳ＤＢ番号] = @台帳ＤＢ番号", "@台帳ＤＢ番号", int台帳ＤＢ番号) = False OrElse
+           SQL実行("DELETE FROM [名簿登録状況] WHERE [台帳ＤＢ番号] = @台帳ＤＢ番号", "@台帳ＤＢ番号", int台帳ＤＢ番号) = False Then
+            Dim strエラー As String = エラー内容
+            RollbackTrans()
+            エラー内容 = strエラー
+            Return False
+        End If
+        Return CommitTrans()
+    End Function
+
 End Class
