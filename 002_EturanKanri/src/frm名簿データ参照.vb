@@ -114,6 +114,7 @@ Public Class frm名簿データ参照
             Return False
         End If
         Me.txt簿冊.Enabled = (obj詳細設定管理.閲覧検索条件_簿冊番号 = "1")
+        Me.txt簿冊.BackColor = If(Me.txt簿冊.Enabled, Color.White, SystemColors.Control)
         Return True
     End Function
 
