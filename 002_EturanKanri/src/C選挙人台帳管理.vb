@@ -341,4 +341,109 @@ Public Class C選挙人台帳管理
         Return st
     End Function
 
+    '---- 登録者メンテナンス
+    ''' <summary>一括更新するフラグ</summary>
+    Public Enum フラグenum
+        第１１条
+        ＤＶ
+        抹消
+        転出
+    End Enum
+    Private Shared ReadOnly フラグ列名() As String = {"[１１条フラグ]", "[ＤＶフラグ]", "[抹消フラグ]", "[転出フラグ]"}
+
+    '------------------------------------------------------------------------------------------------
+    '名簿登録状況一覧:登録されている台帳(名簿登録日 yyyy/MM/dd の新しい順)
+    '------------------------------------------------------------------------------------------------
+    Public Function 名簿登録状況一覧(ByRef st一覧() As st名簿登録状況) As Boolean
+        Dim dt As DataTable = Nothing
+        st一覧 = New st名簿登録状況(-1) {}
+        If SQL検索("SELECT [名簿登録日], [登録区分], [取り込み元] FROM [名簿登録状況] ORDER BY [名簿登録日] DESC", dt) = False Then Return False
+        ReDim st一覧(dt.Rows.Count - 1)
+        For i As Integer = 0 To dt.Rows.Count - 1
+            With st一覧(i)
+                .名簿登録日 = 文字列(dt.Rows(i)("名簿登録日")) : .登録区分 = 文字列(dt.Rows(i)("登録区分")) : .取り込み元 = 文字列(dt.Rows(i)("取り込み元"))
+            End With
+        Next
+        Return True
+    End Function
+
+    '------------------------------------------------------------------------------------------------
+    '選挙人検索:名簿登録日の台帳の選挙人を台帳番号(一致)と氏名(氏名かカナの一部)で探す(""の条件は使わない)
+    '------------------------------------------------------------------------------------------------
+    Public Function 選挙人検索(ByVal str名簿登録日 As String, ByVal str台帳番号 As String, ByVal str氏名 As String, ByRef st選挙人一覧() As st選挙人) As Boolean
+        Dim dt As DataTable = Nothing
+        Dim int台帳ＤＢ番号 As Integer
+        st選挙人一覧 = New st選挙人(-1) {}
+        If 登録者台帳ＤＢ番号取得(str名簿登録日, int台帳ＤＢ番号) = False Then Return False
+        Dim strSql As String = "SELECT " & 列名 & " FROM [選挙人台帳] WHERE [台帳ＤＢ番号] = @台帳ＤＢ番号"
+        If str台帳番号 <> "" Then strSql &= " AND [台帳番号] = @台帳番号"
+        If str氏名 <> "" Then strSql &= " AND ([氏名] LIKE @氏名 OR [カナ] LIKE @氏名)"
+        If SQL検索(strSql & " ORDER BY [投票区コード], [簿冊番号], [頁番号], [行番号], [台帳番号]", dt,
+                   "@台帳ＤＢ番号", int台帳ＤＢ番号, "@台帳番号", str台帳番号, "@氏名", "%" & str氏名 & "%") = False Then
+            Return False
+        End If
+        ReDim st選挙人一覧(dt.Rows.Count - 1)
+        For i As Integer = 0 To dt.Rows.Count - 1
+            st選挙人一覧(i) = 行から選挙人(dt.Rows(i))
+            st選挙人一覧(i).台帳ＤＢ番号 = int台帳ＤＢ番号.ToString()
+        Next
+        Return True
+    End Function
+
+    '------------------------------------------------------------------------------------------------
+    '選挙人フラグ更新:台帳ＤＢ番号・台帳番号の選挙人の１１条・ＤＶ・抹消・転出フラグを更新する
+    '------------------------------------------------------------------------------------------------
+    Public Function 選挙人フラグ更新(ByVal st As st選挙人) As Boolean
+        With st
+            If SQL実行("UPDATE [選挙人台帳] SET [１１条フラグ] = @１１条フラグ, [ＤＶフラグ] = @ＤＶフラグ, [抹消フラグ] = @抹消フラグ, [転出フラグ] = @転出フラグ" &
+                       " WHERE [台帳ＤＢ番号] = @台帳ＤＢ番号 AND [台帳番号] = @台帳番号", "@１１条フラグ", .第１１条フラグ, "@ＤＶフラグ", .ＤＶフラグ,
+                       "@抹消フラグ", .抹消フラグ, "@転出フラグ", .転出フラグ, "@台帳ＤＢ番号", CInt(.台帳ＤＢ番号), "@台帳番号", .台帳番号) = False Then
+                Return False
+            End If
+        End With
+        If mint処理件数 = 0 Then
+            エラー内容 = "台帳番号 " & st.台帳番号 & " の選挙人は台帳にありません。"
+            Return False
+        End If
+        Return True
+    End Function
+
+    '------------------------------------------------------------------------------------------------
+    'フラグ一括更新:名簿登録日の台帳の台帳番号の選挙人のフラグを設定("1")または解除("0")する(1つのトランザクション)
+    '引数:int該当なし:台帳にない台帳番号(str台帳番号の添字)。データベースのエラーのときは何も更新しない
+    '------------------------------------------------------------------------------------------------
+    Public Function フラグ一括更新(ByVal str名簿登録日 As String, ByVal enmフラグ As フラグenum, ByVal bln設定 As Boolean,
+                             ByVal str台帳番号() As String, ByRef int該当なし() As Integer) As Boolean
+        Dim int台帳ＤＢ番号 As Integer
+        Dim lst該当なし As New List(Of Integer)
+        int該当なし = New Integer(-1) {}
+        If 登録者台帳ＤＢ番号取得(str名簿登録日, int台帳ＤＢ番号) = False Then Return False
+        If BeginTrans() = False Then Return False
+        For i As Integer = 0 To str台帳番号.Length - 1
+            If SQL実行("UPDATE [選挙人台帳] SET " & フラグ列名(enmフラグ) & " = @フラグ WHERE [台帳ＤＢ番号] = @台帳ＤＢ番号 AND [台帳番号] = @台帳番号",
+                       "@フラグ", If(bln設定, "1", "0"), "@台帳ＤＢ番号", int台帳ＤＢ番号, "@台帳番号", str台帳番号(i)) = False Then
+                Dim strエラー As String = エラー内容
+                RollbackTrans()
+                エラー内容 = strエラー
+                Return False
+            End If
+            If mint処理件数 = 0 Then lst該当なし.Add(i)
+        Next
+        If CommitTrans() = False Then Return False
+        int該当なし = lst該当なし.ToArray()
+        Return True
+    End Function
+
+    '名簿登録日の台帳ＤＢ番号(台帳がないときはエラー)
+    Private Function 登録者台帳ＤＢ番号取得(ByVal str名簿登録日 As String, ByRef int台帳ＤＢ番号 As Integer) As Boolean
+        Dim str台帳ＤＢ番号 As String = ""
+        If 名簿登録日指定台帳ＤＢ番号取得(str名簿登録日, str台帳ＤＢ番号) = False Then Return False
+        If str台帳ＤＢ番号 = "" Then
+            エラー内容 = "名簿登録日 " & str名簿登録日 & " の台帳がありません。"
+            Return False
+        End If
+        int台帳ＤＢ番号 = CInt(str台帳ＤＢ番号)
+        Return True
+    End Function
+
 End Class

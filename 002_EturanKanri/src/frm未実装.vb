@@ -6,5 +6,3 @@ Public Class frm項目名登録 : Inherits frmベース : End Class
 Public Class frm名簿データ削除 : Inherits frmベース : End Class
 Public Class frm名簿登録日変更 : Inherits frmベース : End Class
 Public Class frm名簿データ参照 : Inherits frmベース : End Class
-Public Class frm名簿データ一括更新 : Inherits frmベース : End Class
-Public Class frm名簿データ個別更新 : Inherits frmベース : End Class
