@@ -2,5 +2,3 @@
 Public Class frm申出一覧 : Inherits frmベース : End Class
 Public Class frmレイアウト設定 : Inherits frmベース : End Class
 Public Class frm項目名登録 : Inherits frmベース : End Class
-Public Class frm名簿データ一括更新 : Inherits frmベース : End Class
-Public Class frm名簿データ個別更新 : Inherits frmベース : End Class
