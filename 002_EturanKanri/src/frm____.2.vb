@@ -323,7 +323,7 @@ Public Class frm申出登録 : Inherits frmベース
             ' The search is by date and serial, and the record is then taken from index 0.
             If .閲覧申出検索(str申請日, "", 申請連番, True) = False Then
                 strメッセージ = "閲覧申出情報の取得でエラーが発生しました。"
-                strメッセージ = strメッセージ & メッセージ編集(strメッセージ, .エラー内容)
+                strメッセージ = メッセージ編集(strメッセージ, .エラー内容)
             Else
 
                 '選択された閲覧申出データをコールドメンバーにコピー
@@ -410,7 +410,7 @@ Public Class frm申出登録 : Inherits frmベース
 
             If .閲覧ログ検索("", "", str申請日, str申請連番) = False Then
                 strメッセージ = "閲覧ログ情報の取得でエラーが発生しました。"
-                strメッセージ = strメッセージ & メッセージ編集(strメッセージ, .エラー内容)
+                strメッセージ = メッセージ編集(strメッセージ, .エラー内容)
             Else
                 int閲覧ログ件数 = .閲覧ログ件数
                 bln成功 = True
@@ -858,7 +858,7 @@ Public Class frm申出登録 : Inherits frmベース
             ' "32" is the item category for the 活動の内容 list.
             If .項目名検索("32", "") = False Then
                 strメッセージ = "項目名情報の取得でエラーが発生しました。"
-                strメッセージ = strメッセージ & メッセージ編集(strメッセージ, .エラー内容)
+                strメッセージ = メッセージ編集(strメッセージ, .エラー内容)
             Else
                 ' An empty master list is treated as a failure.
                 If .項目名件数 = 0 Then
