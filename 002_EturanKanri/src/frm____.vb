@@ -55,7 +55,7 @@ Partial Public Class frm申出一覧
             ' Users without update rights can only view, so the edit button is relabelled 申出参照 and
             ' the other update controls stay off.
             Me.cmd申出新規登録.Enabled = True
-            Me.chk複写登録.Enabled = True
+            Me.chk複写登録.Enabled = False
             Me.cmd申出修正登録.Enabled = False
             Me.cmd申出修正登録.Text = "申出修正登録"
             Me.cmd申出削除.Enabled = False

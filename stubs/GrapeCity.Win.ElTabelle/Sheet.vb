@@ -548,7 +548,7 @@ Public Class Sheet
         MyBase.OnPaint(e)
         Dim g As Graphics = e.Graphics
         Dim area As Rectangle = DataArea()
-        Dim lastRow As Integer = mTopRow
+        Dim lastRow As Integer = mTopRow - 1          ' no row headers to draw when the sheet has no rows
         Using grid As New Pen(SystemColors.ControlDark), headerBack As New SolidBrush(SystemColors.Control)
             ' cells
             g.SetClip(area)
