@@ -1,4 +1,3 @@
 ' メインメニューが開く画面のうち、まだビルドに入っていない画面の宣言(画面がビルドに入るときに消す)
-Public Class frm申出一覧 : Inherits frmベース : End Class
 Public Class frmレイアウト設定 : Inherits frmベース : End Class
 Public Class frm項目名登録 : Inherits frmベース : End Class
