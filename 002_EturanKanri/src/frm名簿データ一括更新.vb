@@ -14,8 +14,9 @@ Public Class frm名簿データ一括更新
         '更新できない使用者は更新ボタンを使えない
         Me.cmd更新.Enabled = gobjユーザー.IsＤＢ更新可
         Me.txtファイル.Text = ""
-        If frm名簿データ個別更新.名簿登録日表示(Me.cbo名簿登録日, mst名簿登録状況, mobj選挙人台帳管理) = False Then
-            メッセージ表示_エラー(メッセージ編集("名簿登録状況の取得でエラーが発生しました。", mobj選挙人台帳管理.エラー内容), "")
+        Dim strメッセージ As String = ""
+        If 名簿一覧表示(Me.cbo名簿登録日, mst名簿登録状況, strメッセージ) = False Then
+            メッセージ表示_エラー(strメッセージ, "")
         End If
     End Sub
 
@@ -63,7 +64,7 @@ Public Class frm名簿データ一括更新
             If optフラグ(i).Checked Then enmフラグ = CType(i, C選挙人台帳管理.フラグenum)
         Next
         Dim str名簿登録日 As String = mst名簿登録状況(Me.cbo名簿登録日.SelectedIndex).名簿登録日
-        strメッセージ = "名簿登録日 " & Me.cbo名簿登録日.Text & " の台帳で、ファイルの " & str台帳番号.Length & " 人の「" & optフラグ(enmフラグ).Text &
+        strメッセージ = "名簿登録日 " & C日付.和暦変換(str名簿登録日, "gy年M月d日") & " の台帳で、ファイルの " & str台帳番号.Length & " 人の「" & optフラグ(enmフラグ).Text &
                         "」を" & If(Me.opt設定.Checked, "設定", "解除") & "します。よろしいですか？"
         If メッセージ表示_確認(strメッセージ, "") = False Then Exit Sub
 

@@ -12,24 +12,12 @@ Public Class frm名簿データ個別更新
     Private Sub frm名簿データ個別更新_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '更新できない使用者はフラグを見るだけ
         Me.grpフラグ.Enabled = gobjユーザー.IsＤＢ更新可
-        If 名簿登録日表示(Me.cbo名簿登録日, mst名簿登録状況, mobj選挙人台帳管理) = False Then
-            メッセージ表示_エラー(メッセージ編集("名簿登録状況の取得でエラーが発生しました。", mobj選挙人台帳管理.エラー内容), "")
+        Dim strメッセージ As String = ""
+        If 名簿一覧表示(Me.cbo名簿登録日, mst名簿登録状況, strメッセージ) = False Then
+            メッセージ表示_エラー(strメッセージ, "")
         End If
         Call 選挙人クリア()
     End Sub
-
-    '------------------------------------------------------------------------------------------------
-    '名簿登録日表示:登録されている台帳の名簿登録日(和暦)をコンボに並べる(選択なし)
-    '------------------------------------------------------------------------------------------------
-    Friend Shared Function 名簿登録日表示(ByVal cbo As ComboBox, ByRef st一覧() As C選挙人台帳管理.st名簿, ByVal obj管理 As C選挙人台帳管理) As Boolean
-        cbo.Items.Clear()
-        If obj管理.名簿登録状況一覧(st一覧) = False Then Return False
-        For Each st As C選挙人台帳管理.st名簿 In st一覧
-            cbo.Items.Add(C日付.和暦変換(st.名簿登録日))
-        Next
-        cbo.SelectedIndex = -1
-        Return True
-    End Function
 
     Private Sub cbo名簿登録日_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbo名簿登録日.SelectedIndexChanged
         Call 選挙人クリア()

@@ -22,7 +22,7 @@ Public Class frm名簿データ削除
         Dim strmsg As String = ""
 
         Me.Cursor = Cursors.WaitCursor
-        Dim blnret As Boolean = 名簿一覧表示(strmsg)
+        Dim blnret As Boolean = 名簿一覧表示(Me.cbo名簿登録日, mast名簿, strmsg)
         Me.Cursor = Cursors.Default
 
         If blnret = False Then
@@ -54,7 +54,7 @@ Public Class frm名簿データ削除
             メッセージ表示_エラー(メッセージ編集("名簿データの削除でエラーが発生しました。", obj選挙人台帳管理.エラー内容), "")
             Exit Sub
         End If
-        Dim blnret As Boolean = 名簿一覧表示(strmsg)
+        Dim blnret As Boolean = 名簿一覧表示(Me.cbo名簿登録日, mast名簿, strmsg)
         Me.Cursor = Cursors.Default
 
         If blnret Then
@@ -66,21 +66,6 @@ Public Class frm名簿データ削除
 #End Region
 
 #Region "内部メソッド"
-    '------------------------------------------------------------------------------------------------
-    '名簿一覧表示:登録されている名簿をコンボに並べる(名簿登録日と件数)
-    '------------------------------------------------------------------------------------------------
-    Private Function 名簿一覧表示(ByRef strメッセージ As String) As Boolean
-        Dim obj選挙人台帳管理 As New C選挙人台帳管理
-        If obj選挙人台帳管理.名簿登録状況一覧(mast名簿) = False Then
-            strメッセージ = メッセージ編集("名簿登録状況の取得でエラーが発生しました。", obj選挙人台帳管理.エラー内容)
-            Return False
-        End If
-        Me.cbo名簿登録日.Items.Clear()
-        For Each st As C選挙人台帳管理.st名簿 In mast名簿
-            Me.cbo名簿登録日.Items.Add(C日付.和暦変換(st.名簿登録日, "gy年M月d日") & "  (" & st.件数.ToString("#,0") & "件)")
-        Next
-        Return True
-    End Function
 #End Region
 
 End Class

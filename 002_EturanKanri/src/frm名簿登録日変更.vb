@@ -23,7 +23,7 @@ Public Class frm名簿登録日変更
 
         Me.txt名簿登録日.Text = ""
         Me.Cursor = Cursors.WaitCursor
-        Dim blnret As Boolean = 名簿一覧表示(strmsg)
+        Dim blnret As Boolean = 名簿一覧表示(Me.cbo名簿登録日, mast名簿, strmsg)
         Me.Cursor = Cursors.Default
 
         If blnret = False Then
@@ -76,7 +76,7 @@ Public Class frm名簿登録日変更
             Exit Sub
         End If
         '変更した名簿を選び直す
-        Dim blnret As Boolean = 名簿一覧表示(strmsg)
+        Dim blnret As Boolean = 名簿一覧表示(Me.cbo名簿登録日, mast名簿, strmsg)
         If blnret Then Me.cbo名簿登録日.SelectedIndex = Array.FindIndex(mast名簿, Function(st) st.台帳ＤＢ番号 = st名簿.台帳ＤＢ番号)
         Me.Cursor = Cursors.Default
 
@@ -89,22 +89,6 @@ Public Class frm名簿登録日変更
 #End Region
 
 #Region "内部メソッド"
-    '------------------------------------------------------------------------------------------------
-    '名簿一覧表示:登録されている名簿をコンボに並べる(名簿登録日と件数)
-    '------------------------------------------------------------------------------------------------
-    Private Function 名簿一覧表示(ByRef strメッセージ As String) As Boolean
-        Dim obj選挙人台帳管理 As New C選挙人台帳管理
-        If obj選挙人台帳管理.名簿登録状況一覧(mast名簿) = False Then
-            strメッセージ = メッセージ編集("名簿登録状況の取得でエラーが発生しました。", obj選挙人台帳管理.エラー内容)
-            Return False
-        End If
-        Me.cbo名簿登録日.Items.Clear()
-        For Each st As C選挙人台帳管理.st名簿 In mast名簿
-            Me.cbo名簿登録日.Items.Add(C日付.和暦変換(st.名簿登録日, "gy年M月d日") & "  (" & st.件数.ToString("#,0") & "件)")
-        Next
-        Return True
-    End Function
-
     '------------------------------------------------------------------------------------------------
     '入力チェック(戻り値:メッセージ、""は誤りなし)
     '------------------------------------------------------------------------------------------------

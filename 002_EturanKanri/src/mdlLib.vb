@@ -44,4 +44,20 @@ Public Module mdlLib
         Return Long.TryParse(str値, Globalization.NumberStyles.None, Nothing, lng値)
     End Function
 
+    '------------------------------------------------------------------------------------------------
+    '名簿一覧表示:登録されている名簿をコンボに並べる(名簿登録日と件数)
+    '------------------------------------------------------------------------------------------------
+    Public Function 名簿一覧表示(ByVal cbo As ComboBox, ByRef ast名簿() As C選挙人台帳管理.st名簿, ByRef strメッセージ As String) As Boolean
+        Dim obj選挙人台帳管理 As New C選挙人台帳管理
+        If obj選挙人台帳管理.名簿登録状況一覧(ast名簿) = False Then
+            strメッセージ = メッセージ編集("名簿登録状況の取得でエラーが発生しました。", obj選挙人台帳管理.エラー内容)
+            Return False
+        End If
+        cbo.Items.Clear()
+        For Each st As C選挙人台帳管理.st名簿 In ast名簿
+            cbo.Items.Add(C日付.和暦変換(st.名簿登録日, "gy年M月d日") & "  (" & st.件数.ToString("#,0") & "件)")
+        Next
+        Return True
+    End Function
+
 End Module

@@ -40,7 +40,7 @@ Public Class 登録者メンテナンスTests
         台帳作成("2024/04/01", "2024/10/01")
         Using frm As New frm名簿データ個別更新
             frm.Show()
-            Assert.Equal({"令和6年10月1日", "令和6年4月1日"}, frm.cbo名簿登録日.Items.Cast(Of String).ToArray())
+            Assert.Equal({"令和6年10月1日  (3件)", "令和6年4月1日  (3件)"}, frm.cbo名簿登録日.Items.Cast(Of String).ToArray())
             frm.txt氏名.Text = "ヤマダ"
             メッセージ応答()
             frm.cmd検索.PerformClick()
