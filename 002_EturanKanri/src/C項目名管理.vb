@@ -55,4 +55,23 @@ Public Class C項目名管理
         Return Array.FindIndex(mst項目名, Function(st) st.キー１ = strキー)
     End Function
 
+    '------------------------------------------------------------------------------------------------
+    '項目名登録:区分の項目名を配列の内容に置き換える(キー１は区分の中で重複しないこと)
+    '------------------------------------------------------------------------------------------------
+    Public Function 項目名登録(ByVal str区分 As String, ByVal ast() As st項目名) As Boolean
+        If BeginTrans() = False Then Return False
+        If SQL実行("DELETE FROM [項目名] WHERE [区分] = @区分", "@区分", str区分) = False Then
+            RollbackTrans()
+            Return False
+        End If
+        For Each st As st項目名 In ast
+            If SQL実行("INSERT INTO [項目名] ([区分], [キー１], [翻訳１], [サブアイテム１]) VALUES (@区分, @キー, @翻訳, @サブアイテム)",
+                       "@区分", str区分, "@キー", st.キー１, "@翻訳", st.翻訳１, "@サブアイテム", st.サブアイテム１) = False Then
+                RollbackTrans()
+                Return False
+            End If
+        Next
+        Return CommitTrans()
+    End Function
+
 End Class
