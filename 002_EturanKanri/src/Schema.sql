@@ -13,6 +13,7 @@ CREATE TABLE [senacclog] (
     [a_rptpath] NVARCHAR(200), [a_rptno] NVARCHAR(20),
     [a_yobi1] NVARCHAR(50), [a_yobi2] NVARCHAR(50), [a_yobi3] NVARCHAR(50), [a_yobi4] NVARCHAR(50), [a_yobi5] NVARCHAR(50)
 );
+CREATE INDEX [IX_senacclog_a_jcd] ON [senacclog] ([a_jcd], [a_sqn]);
 
 -- 閲覧申出(C閲覧申出管理):申請日+申請連番がキー
 CREATE TABLE [閲覧申出] (
@@ -104,6 +105,9 @@ CREATE TABLE [選挙人台帳] (
     [１１条フラグ] NVARCHAR(1), [ＤＶフラグ] NVARCHAR(1), [抹消フラグ] NVARCHAR(1), [転出フラグ] NVARCHAR(1), [初回登録フラグ] NVARCHAR(1),
     PRIMARY KEY ([台帳ＤＢ番号], [台帳番号])
 );
+
+CREATE INDEX [IX_仮選挙人台帳_台帳番号] ON [仮選挙人台帳] ([台帳番号]);
+CREATE INDEX [IX_選挙人台帳_台帳番号] ON [選挙人台帳] ([台帳番号]);
 
 CREATE TABLE [名簿登録状況] (
     [台帳ＤＢ番号] INT NOT NULL PRIMARY KEY, [名簿登録日] NVARCHAR(10) NOT NULL, [登録区分] NVARCHAR(1), [取り込み元] NVARCHAR(2)
