@@ -18,7 +18,7 @@ CREATE TABLE [senacclog] (
 CREATE TABLE [閲覧申出] (
     [申請日] NVARCHAR(10) NOT NULL, [申請連番] INT NOT NULL,
     [申出者氏名] NVARCHAR(50), [申出者住所] NVARCHAR(100),
-    [閲覧目的CD] NVARCHAR(10), [閲覧方法CD] NVARCHAR(2),
+    [閲覧目的CD] NVARCHAR(20), [閲覧方法CD] NVARCHAR(2),
     [閲覧事項利用目的] NVARCHAR(100), [閲覧対象者範囲] NVARCHAR(100),
     [責任者氏名] NVARCHAR(50), [責任者住所] NVARCHAR(100),
     [閲覧者事項] NVARCHAR(100), [備考] NVARCHAR(200),
@@ -35,7 +35,7 @@ CREATE TABLE [閲覧申出閲覧者] (
 -- 閲覧申出の閲覧範囲(区分 1:投票区 2:町丁目)
 CREATE TABLE [閲覧申出範囲] (
     [申請日] NVARCHAR(10) NOT NULL, [申請連番] INT NOT NULL, [区分] NVARCHAR(1) NOT NULL,
-    [閲覧範囲CD] NVARCHAR(10) NOT NULL, [閲覧範囲名] NVARCHAR(100),
+    [閲覧範囲CD] NVARCHAR(20) NOT NULL, [閲覧範囲名] NVARCHAR(100),
     PRIMARY KEY ([申請日], [申請連番], [区分], [閲覧範囲CD])
 );
 
