@@ -562,6 +562,8 @@ Public Class frm帳表出力
                     ' The call that reports EOF returns no record, which is why the row is only
                     ' added when bolEOF is still False.
                     bln処理結果 = .Read(arrCSV, bolEOF)
+                    '項目(行番号まで)の足りないレコードは読めないレコードとする
+                    If bln処理結果 AndAlso Not bolEOF AndAlso arrCSV.Length < 10 Then .エラー内容 = "項目が足りません。(" & strログファイル & ")" : bln処理結果 = False
                     If bln処理結果 = False Then
                         strメッセージ = "閲覧詳細ログファイルの読み込みでエラーが発生しました。"
                         strメッセージ += vbCrLf & .エラー内容
@@ -571,8 +573,8 @@ Public Class frm帳表出力
                         i += 1
                         ReDim Preserve obj詳細ログ(i)
                         With obj詳細ログ(i)
-                            ' Only fields 3 to 9 are used. A line with fewer than 10 fields throws
-                            ' here, and OutputExcel catches that and fails the whole export.
+                            ' Only fields 3 to 9 are used. A line with fewer than 10 fields is reported
+                            ' above as unreadable.
                             .閲覧日 = arrCSV(3)
                             ' The time is stored as HHmmss and written as HH:mm:ss, for example
                             ' "093015" becomes "09:30:15".

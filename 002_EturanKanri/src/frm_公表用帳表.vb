@@ -20,8 +20,11 @@ Public Class frm_公表用帳表
     '------------------------------------------------------------------------------------------------
     Private Sub frm_公表用帳表_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If cmdExec.Enabled = False Then Exit Sub
+        '開始と終了が逆転していた場合入れ替える(帳表出力の他の帳票と同じ)
+        Dim str開始 As String = fBUF1, str終了 As String = fBUF2
+        If IsDate(str開始) AndAlso IsDate(str終了) AndAlso CDate(str開始) > CDate(str終了) Then str開始 = fBUF2 : str終了 = fBUF1
         With obj閲覧ログ管理
-            If .閲覧ログ検索(fBUF1, fBUF2, "", "") = False Then
+            If .閲覧ログ検索(str開始, str終了, "", "") = False Then
                 メッセージ表示_エラー(メッセージ編集("閲覧ログ情報の取得でエラーが発生しました。", .エラー内容), "")
                 cmdExec.Enabled = False
             ElseIf .閲覧ログ件数 = 0 Then

@@ -187,6 +187,7 @@ Public Class 閲覧ログ帳票Tests
     Public Sub 帳表出力のログ出力は詳細ログの行ごとに書き詳細ログのない閲覧は1行にする()
         Dim strフォルダ As String = 準備()
         Dim str行 As New List(Of String())
+        IO.File.WriteAllText(strフォルダ & "/logs/20240405_002_001.log", "T1,u,x,20240410")   '項目の足りない行は読めないログ
         Using frm As New frm帳表出力
             frm.Show()
             Application.DoEvents()
@@ -203,6 +204,7 @@ Public Class 閲覧ログ帳票Tests
         End Using
         Assert.Equal(0, 未応答数)
         Assert.Contains("20240401_001_003.log", 表示メッセージ(0))
+        Assert.Contains("20240405_002_001.log", 表示メッセージ(0))
         Assert.Equal(6, str行.Count)
         Assert.Equal({"閲覧申請日", "閲覧連番", "閲覧申請備考"}, {str行(0)(0), str行(0)(2), str行(0)(24)})
         Assert.Equal({"20240401", "1", "1", "令和6年4月2日", "田中一郎", "新潟市東区4-4", "令和6年3月1日", "運転免許証", "", "09:30:00", "10:30:00",
@@ -222,8 +224,8 @@ Public Class 閲覧ログ帳票Tests
             frm.Show()
             Assert.False(frm.cmd帳票出力.Visible)
             Assert.True(frm.btn_公表帳表.Visible)
-            frm.txt日付開始.Text = "令和6年4月4日"
-            frm.txt日付終了.Text = "令和6年4月30日"
+            frm.txt日付開始.Text = "令和6年4月30日"     '逆の範囲は入れ替える
+            frm.txt日付終了.Text = "令和6年4月4日"
             画面応答(Of frm_公表用帳表)(Sub(f)
                                      Assert.True(f.grp公示日.Visible)
                                      f.txt公示日.Text = "令和6年5月1日"
