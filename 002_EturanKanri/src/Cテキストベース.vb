@@ -29,19 +29,24 @@ Public MustInherit Class Cテキストベース
     '------------------------------------------------------------------------------------------------
     Public Function Open(ByVal strファイル As String, ByVal enm文字コード As EncodingEnum) As Boolean
         Try
-            Dim objEncoding As Text.Encoding
-            Select Case enm文字コード
-                Case EncodingEnum.Unicode : objEncoding = Text.Encoding.Unicode
-                Case EncodingEnum.UnicodeBigEndian : objEncoding = Text.Encoding.BigEndianUnicode
-                Case EncodingEnum.UTF8 : objEncoding = Text.Encoding.UTF8
-                Case Else : objEncoding = Text.Encoding.GetEncoding("Shift_JIS")
-            End Select
-            mobjReader = New IO.StreamReader(strファイル, objEncoding, False)
+            mobjReader = New IO.StreamReader(strファイル, 文字エンコーディング(enm文字コード), False)
             Return True
         Catch ex As Exception
             エラー内容 = ex.Message
             Return False
         End Try
+    End Function
+
+    '------------------------------------------------------------------------------------------------
+    '文字エンコーディング:文字コードのEncoding
+    '------------------------------------------------------------------------------------------------
+    Public Shared Function 文字エンコーディング(ByVal enm文字コード As EncodingEnum) As Text.Encoding
+        Select Case enm文字コード
+            Case EncodingEnum.Unicode : Return Text.Encoding.Unicode
+            Case EncodingEnum.UnicodeBigEndian : Return Text.Encoding.BigEndianUnicode
+            Case EncodingEnum.UTF8 : Return Text.Encoding.UTF8
+            Case Else : Return Text.Encoding.GetEncoding("Shift_JIS")
+        End Select
     End Function
 
     '------------------------------------------------------------------------------------------------

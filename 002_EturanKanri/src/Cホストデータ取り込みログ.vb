@@ -35,15 +35,8 @@ Public Class Cホストデータ取り込みログ
     Private Function 書き込み(ByVal strテキスト As String) As Boolean
         Try
             If mobjWriter Is Nothing Then
-                Dim objEncoding As Text.Encoding
-                Select Case 文字エンコーディング
-                    Case Cテキストベース.EncodingEnum.Unicode : objEncoding = Text.Encoding.Unicode
-                    Case Cテキストベース.EncodingEnum.UnicodeBigEndian : objEncoding = Text.Encoding.BigEndianUnicode
-                    Case Cテキストベース.EncodingEnum.UTF8 : objEncoding = Text.Encoding.UTF8
-                    Case Else : objEncoding = Text.Encoding.GetEncoding("Shift_JIS")
-                End Select
                 IO.Directory.CreateDirectory(gstrMyPath & ログフォルダ)
-                mobjWriter = New IO.StreamWriter(gstrMyPath & ログフォルダ & "\" & Now.ToString("yyyyMMdd_HHmmss") & ".log", True, objEncoding)
+                mobjWriter = New IO.StreamWriter(gstrMyPath & ログフォルダ & "\" & Now.ToString("yyyyMMdd_HHmmss") & ".log", True, Cテキストベース.文字エンコーディング(文字エンコーディング))
                 mobjWriter.AutoFlush = True
                 If ホストデータファイル <> "" Then mobjWriter.WriteLine("ホストデータファイル:" & ホストデータファイル)
             End If

@@ -59,13 +59,13 @@ Public Class C選挙人台帳管理
     '------------------------------------------------------------------------------------------------
     Public Function 名簿登録日指定台帳ＤＢ番号取得(ByVal str名簿登録日 As String, ByRef str台帳ＤＢ番号 As String) As Boolean
         Dim dt As DataTable = Nothing
-        Dim dte As Date
+        Dim str登録日 As String = ""
         str台帳ＤＢ番号 = ""
-        If C日付.TryParse(str名簿登録日, dte) = False Then
+        If 日付取得(str名簿登録日, str登録日) = False OrElse str登録日 = "" Then
             エラー内容 = "名簿登録日が日付ではありません。(" & str名簿登録日 & ")"
             Return False
         End If
-        If SQL検索("SELECT [台帳ＤＢ番号] FROM [名簿登録状況] WHERE [名簿登録日] = @名簿登録日", dt, "@名簿登録日", dte.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture)) = False Then
+        If SQL検索("SELECT [台帳ＤＢ番号] FROM [名簿登録状況] WHERE [名簿登録日] = @名簿登録日", dt, "@名簿登録日", str登録日) = False Then
             Return False
         End If
         If dt.Rows.Count > 0 Then str台帳ＤＢ番号 = CStr(dt.Rows(0)("台帳ＤＢ番号"))
@@ -189,11 +189,11 @@ Public Class C選挙人台帳管理
     '            (行番号は行番号も附番が"1"のとき、またはファイルに行番号がないとき附番する)
     '------------------------------------------------------------------------------------------------
     Public Function 台帳ＤＢ登録(ByVal bln初回登録フラグ自動 As Boolean, ByVal bln頁番号自動 As Boolean, ByVal st名簿登録状況 As st名簿登録状況) As Boolean
-        Dim dte As Date
+        Dim str登録日 As String = ""
         Dim int行数 As Integer = 0
         mstr処理時間 = Now.ToString() & " 台帳作成開始" & vbCrLf
 
-        If C日付.TryParse(st名簿登録状況.名簿登録日, dte) = False Then
+        If 日付取得(st名簿登録状況.名簿登録日, str登録日) = False OrElse str登録日 = "" Then
             エラー内容 = "名簿登録日が日付ではありません。(" & st名簿登録状況.名簿登録日 & ")"
             Return False
         End If
@@ -209,7 +209,7 @@ Public Class C選挙人台帳管理
         Dim bln行番号附番 As Boolean = bln頁番号自動 AndAlso obj詳細設定.行番号も附番 = "1"
 
         If BeginTrans() = False Then Return False
-        If 台帳作成(dte.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture), bln初回登録フラグ自動, bln頁番号自動, bln行番号附番, int行数, st名簿登録状況) = False Then
+        If 台帳作成(str登録日, bln初回登録フラグ自動, bln頁番号自動, bln行番号附番, int行数, st名簿登録状況) = False Then
             Dim strエラー As String = エラー内容
             RollbackTrans()
             エラー内容 = strエラー
@@ -399,12 +399,11 @@ Public Class C選挙人台帳管理
     '閲覧ログの閲覧抄本登録日は閲覧したときの記録なので変えない
     '------------------------------------------------------------------------------------------------
     Public Function 名簿登録日変更(ByVal str台帳ＤＢ番号 As String, ByVal str名簿登録日 As String) As Boolean
-        Dim dte As Date
-        If C日付.TryParse(str名簿登録日, dte) = False Then
+        Dim str登録日 As String = ""
+        If 日付取得(str名簿登録日, str登録日) = False OrElse str登録日 = "" Then
             エラー内容 = "名簿登録日が日付ではありません。(" & str名簿登録日 & ")"
             Return False
         End If
-        Dim str登録日 As String = dte.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture)
         If SQL実行("UPDATE [名簿登録状況] SET [名簿登録日] = @名簿登録日 WHERE [台帳ＤＢ番号] = @台帳ＤＢ番号 AND NOT EXISTS (SELECT * FROM [名簿登録状況] S WHERE S.[名簿登録日] = @名簿登録日 AND S.[台帳ＤＢ番号] <> @台帳ＤＢ番号)",
                    "@名簿登録日", str登録日, "@台帳ＤＢ番号", CInt(str台帳ＤＢ番号)) = False Then
             Return False

@@ -171,18 +171,6 @@ Public Class C閲覧ログ管理
         Return True
     End Function
 
-    Private Function 日付取得(ByVal str日付 As String, ByRef str西暦 As String) As Boolean
-        str西暦 = ""
-        If str日付 Is Nothing OrElse str日付.Trim() = "" Then Return True
-        Dim dte As Date
-        If C日付.TryParse(str日付, dte) = False Then
-            エラー内容 = "日付が正しくありません。(" & str日付 & ")"
-            Return False
-        End If
-        str西暦 = dte.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture)
-        Return True
-    End Function
-
     Private Shared Function 申出情報作成(ByVal row As DataRow) As st閲覧ログ
         Dim st As New st閲覧ログ
         st.申請日 = 文字列(row("申請日"))

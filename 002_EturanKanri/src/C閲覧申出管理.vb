@@ -240,17 +240,4 @@ Public Class C閲覧申出管理
         Return st
     End Function
 
-    '和暦または西暦の日付をyyyy/MM/ddにする(""は"")
-    Private Function 日付取得(ByVal str日付 As String, ByRef str西暦 As String) As Boolean
-        str西暦 = ""
-        If str日付 Is Nothing OrElse str日付.Trim() = "" Then Return True
-        Dim dte As Date
-        If C日付.TryParse(str日付, dte) = False Then
-            エラー内容 = "日付が正しくありません。(" & str日付 & ")"
-            Return False
-        End If
-        str西暦 = dte.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture)
-        Return True
-    End Function
-
 End Class

@@ -54,12 +54,6 @@ Public Class Workbook
         End Try
     End Sub
 
-    Public ReadOnly Property FullName As String
-        Get
-            Return mPath
-        End Get
-    End Property
-
     Public Sub PrintPreview()
         Spool("preview")
     End Sub

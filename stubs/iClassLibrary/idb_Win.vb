@@ -30,12 +30,6 @@ Public Class idb_Win
     ' '...' literals and comments, which the rewriting leaves alone
     Private Shared ReadOnly mLiteralPattern As New Regex("('(?:[^']|'')*'|--[^\n]*|/\*[\s\S]*?\*/)")
 
-    Public Shared ReadOnly Property InTrans As Boolean
-        Get
-            Return mTransaction IsNot Nothing
-        End Get
-    End Property
-
     '-----------------------------------------------
     ' 接続: closes any open connection and opens strDBFile. A file that does not exist yet is
     ' created and filled by the schema script strSchemaFile (statements separated by ";").
