@@ -1053,6 +1053,14 @@ Public Class frmホストデータ取り込み
                     ' Clearing the object skips the reading step and the later commit or rollback,
                     ' because no transaction is open.
                     obj選挙人台帳管理 = Nothing
+                ElseIf optデータ種別_新規.Checked Then
+                    ' A new read starts from an empty temporary roll, inside this transaction, so a
+                    ' cancel or a failure puts the earlier rows back.
+                    blnチェック状況 = .仮登録クリア()
+                    If Not blnチェック状況 Then
+                        strメッセージ = "仮登録データの削除でエラーが発生しました。" & vbCrLf & .エラー内容
+                        mobjログ.ログ出力(strメッセージ, False)
+                    End If
                 End If
             End With
         End If

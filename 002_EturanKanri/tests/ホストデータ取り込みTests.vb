@@ -133,6 +133,29 @@ Public Class ホストデータ取り込みTests
     End Sub
 
     <Fact>
+    Public Sub 何も仮登録しない新規の取り込みは前の仮登録から台帳を作らない()
+        Dim strフォルダ As String = 開始()
+        詳細設定("50", "1")
+        Using frm As frmホストデータ取り込み = 画面(ファイル(strフォルダ, "a.csv", "P0001,01,1,山田,,", "P0002,01,1,鈴木,,"))
+            frm.chk台帳ＤＢ登録.Checked = False
+            メッセージ応答(DialogResult.Yes)
+            メッセージ応答()
+            frm.cmd取り込み.PerformClick()
+
+            frm.txtデータファイル.Text = IO.Path.Combine(strフォルダ, "b.csv")
+            IO.File.WriteAllText(frm.txtデータファイル.Text, "")
+            frm.chk台帳ＤＢ登録.Checked = True
+            frm.txt登録日.Text = "令和6年4月1日"
+            メッセージ応答(DialogResult.Yes)
+            メッセージ応答()
+            frm.cmd取り込み.PerformClick()
+            Assert.Contains("仮登録されたデータがありません。", 表示メッセージ(3))
+        End Using
+        Assert.Equal(0, 検索("SELECT * FROM [名簿登録状況]").Rows.Count + 検索("SELECT * FROM [選挙人台帳]").Rows.Count + 検索("SELECT * FROM [仮選挙人台帳]").Rows.Count)
+        Assert.Equal(0, 未応答数)
+    End Sub
+
+    <Fact>
     Public Sub 異動は異動事由の追加変更削除を台帳に行う()
         Dim strフォルダ As String = 開始(True, "Import_Compulsory=1")
         詳細設定("2", "1")
