@@ -48,6 +48,19 @@ Public Class 開始Tests
         Assert.Equal({"tester", "1", "frmテスト", "cmd実行", "操作"}, 行(dt.Rows(0)))
         Assert.Equal({"tester", "2", "frmテスト", "cmd実行", "操作"}, 行(dt.Rows(1)))
         Assert.Equal({"other", "1", "frmテスト", "cmd実行", "操作"}, 行(dt.Rows(2)))
+
+        '検索の行は検索した値を持つ
+        メッセージ応答()     'ログファイル出力先なし
+        メッセージ応答()     '閲覧ログなし
+        Using frm As New frm帳表出力
+            frm.Show()
+            frm.txt日付開始.Text = "令和8年12月1日"
+            frm.txt日付終了.Text = "令和8年12月15日"
+            frm.cmd名簿閲覧状況出力.PerformClick()
+        End Using
+        Assert.Equal(0, 未応答数)
+        dt = 検索("SELECT [a_query] FROM [senacclog] WHERE [a_operation] = '検索' AND [a_frm] = 'frm帳表出力' ORDER BY [a_sqn] DESC")
+        Assert.Contains("WHERE ('2026/12/01' = '' OR L.[閲覧日] >= '2026/12/01') AND ('2026/12/15' = '' OR L.[閲覧日] <= '2026/12/15')", CStr(dt.Rows(0)(0)))
     End Sub
 
     <Fact>

@@ -13,7 +13,8 @@ Imports Mono.Data.Sqlite
 
 Public Class idb_Win
 
-    ''' <summary>The statement last run, as the caller gave it (before rewriting).</summary>
+    ''' <summary>The statement last run, as the caller gave it (before rewriting), with each
+    ''' parameter's value written in place of its name.</summary>
     Public Shared MySql As String = ""
     ''' <summary>The text of the last call's error; "" after a call that succeeded.</summary>
     Public Shared ErrorMessage As String = ""
@@ -29,6 +30,7 @@ Public Class idb_Win
     Private Shared ReadOnly mIsNullPattern As New Regex("\bISNULL(\s*\()", RegexOptions.IgnoreCase)
     ' '...' literals and comments, which the rewriting leaves alone
     Private Shared ReadOnly mLiteralPattern As New Regex("('(?:[^']|'')*'|--[^\n]*|/\*[\s\S]*?\*/)")
+    Private Shared ReadOnly mParamPattern As New Regex("[@:$]\w+")
 
     '-----------------------------------------------
     ' 接続: closes any open connection and opens strDBFile. A file that does not exist yet is
@@ -178,12 +180,22 @@ Public Class idb_Win
         Dim cmd As New SqliteCommand(Rewrite(strSql), mConnection, mTransaction)
         cmd.CommandTimeout = intTimeout
         If params IsNot Nothing Then
+            Dim values As New Dictionary(Of String, String)
             For Each p As KeyValuePair(Of String, Object) In params
                 Dim name As String = If("@:$".IndexOf(p.Key(0)) >= 0, p.Key, "@" & p.Key)
                 cmd.Parameters.Add(New SqliteParameter(name, If(p.Value, DBNull.Value)))
+                values(name) = Literal(p.Value)
             Next
+            MySql = mParamPattern.Replace(strSql, Function(m) If(values.ContainsKey(m.Value), values(m.Value), m.Value))
         End If
         Return cmd
+    End Function
+
+    ' A value as the statement's text would show it: NULL, a number, or a quoted string.
+    Private Shared Function Literal(ByVal value As Object) As String
+        If value Is Nothing OrElse TypeOf value Is DBNull Then Return "NULL"
+        If TypeOf value Is String Then Return "'" & CStr(value).Replace("'", "''") & "'"
+        Return Convert.ToString(value, Globalization.CultureInfo.InvariantCulture)
     End Function
 
     ' Drops table hints and turns ISNULL( into IFNULL(, outside literals and comments.
