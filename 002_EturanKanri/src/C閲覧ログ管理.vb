@@ -158,12 +158,7 @@ Public Class C閲覧ログ管理
                        dt, "@申請日", st閲覧ログ.申請日, "@申請連番", CInt(st閲覧ログ.申請連番)) = False Then
                 Return False
             End If
-            st閲覧ログ.閲覧範囲情報 = New C閲覧申出管理.st閲覧範囲(dt.Rows.Count - 1) {}
-            For j As Integer = 0 To dt.Rows.Count - 1
-                st閲覧ログ.閲覧範囲情報(j).区分 = 文字列(dt.Rows(j)("区分"))
-                st閲覧ログ.閲覧範囲情報(j).閲覧範囲CD = 文字列(dt.Rows(j)("閲覧範囲CD"))
-                st閲覧ログ.閲覧範囲情報(j).閲覧範囲名 = 文字列(dt.Rows(j)("閲覧範囲名"))
-            Next
+            st閲覧ログ.閲覧範囲情報 = C閲覧申出管理.範囲作成(dt.Select())
             lst閲覧ログ(i) = st閲覧ログ
         Next
 

@@ -230,7 +230,7 @@ Public Class C閲覧申出管理
         Return True
     End Function
 
-    Private Shared Function 範囲作成(ByVal rows() As DataRow) As st閲覧範囲()
+    Friend Shared Function 範囲作成(ByVal rows() As DataRow) As st閲覧範囲()
         Dim st() As st閲覧範囲 = New st閲覧範囲(rows.Length - 1) {}
         For i As Integer = 0 To rows.Length - 1
             st(i).区分 = 文字列(rows(i)("区分"))

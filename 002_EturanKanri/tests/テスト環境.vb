@@ -38,6 +38,29 @@ Public Module テスト環境
     End Function
 
     '------------------------------------------------------------------------------------------------
+    '名簿登録日の台帳をホストデータ取り込みの仮登録と台帳作成で作る。選挙人は"台帳番号,投票区,簿冊,頁,行,氏名,11条[,カナ]"
+    '------------------------------------------------------------------------------------------------
+    Public Sub 台帳作成(ByVal str名簿登録日 As String, ByVal ParamArray str選挙人() As String)
+        Dim obj As New C選挙人台帳管理
+        Dim blnDB As Boolean
+        Assert.True(obj.BeginTrans())
+        For Each s As String In str選挙人
+            Dim str() As String = s.Split(","c)
+            Assert.True(obj.選挙人台帳登録(New C選挙人台帳管理.st選挙人 With {.台帳番号 = str(0), .投票区コード = str(1), .簿冊番号 = str(2), .頁番号 = str(3),
+                        .行番号 = str(4), .氏名 = str(5), .カナ = If(str.Length > 7, str(7), Nothing), .住所１ = "東町1", .生年月日 = "1980/01/01", .第１１条フラグ = str(6)}, False, blnDB))
+        Next
+        Assert.True(obj.CommitTrans())
+        Assert.True(obj.台帳ＤＢ登録(True, False, New C選挙人台帳管理.st名簿登録状況 With {.名簿登録日 = str名簿登録日, .登録区分 = "1", .取り込み元 = "01"}))
+    End Sub
+
+    'フォルダにShift_JISのファイルを書く
+    Public Function ファイル(ByVal strフォルダ As String, ByVal strName As String, ByVal ParamArray str行() As String) As String
+        Dim strPath As String = IO.Path.Combine(strフォルダ, strName)
+        IO.File.WriteAllText(strPath, String.Join(vbCrLf, str行) & vbCrLf, Text.Encoding.GetEncoding("Shift_JIS"))
+        Return strPath
+    End Function
+
+    '------------------------------------------------------------------------------------------------
     '次に開くメッセージボックスにボタンで答える(本文は表示メッセージに残す)
     '------------------------------------------------------------------------------------------------
     Public Sub メッセージ応答(Optional ByVal enm答え As DialogResult = DialogResult.OK)

@@ -24,12 +24,6 @@ Public Class ホストデータ取り込みTests
         Return frm
     End Function
 
-    Private Shared Function ファイル(ByVal strフォルダ As String, ByVal strName As String, ByVal ParamArray str行() As String) As String
-        Dim strPath As String = IO.Path.Combine(strフォルダ, strName)
-        IO.File.WriteAllText(strPath, String.Join(vbCrLf, str行) & vbCrLf, Text.Encoding.GetEncoding("Shift_JIS"))
-        Return strPath
-    End Function
-
     Private Shared Function 行(ByVal dt As DataTable) As String()
         Return dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray.Select(Function(o) If(IsDBNull(o), "", CStr(o))))).ToArray()
     End Function

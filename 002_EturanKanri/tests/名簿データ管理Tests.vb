@@ -6,20 +6,6 @@ Imports iClassLibrary
 ''' </summary>
 Public Class 名簿データ管理Tests
 
-    '名簿登録日の台帳をホストデータ取り込みの仮登録と台帳作成で作る。選挙人は"台帳番号,投票区,簿冊,頁,行,氏名,11条"
-    Private Shared Sub 台帳作成(ByVal str名簿登録日 As String, ByVal ParamArray str選挙人() As String)
-        Dim obj As New C選挙人台帳管理
-        Dim blnDB As Boolean
-        Assert.True(obj.BeginTrans())
-        For Each s As String In str選挙人
-            Dim str() As String = s.Split(","c)
-            Assert.True(obj.選挙人台帳登録(New C選挙人台帳管理.st選挙人 With {.台帳番号 = str(0), .投票区コード = str(1), .簿冊番号 = str(2), .頁番号 = str(3),
-                        .行番号 = str(4), .氏名 = str(5), .住所１ = "東町1", .生年月日 = "1980/01/01", .第１１条フラグ = str(6)}, False, blnDB))
-        Next
-        Assert.True(obj.CommitTrans())
-        Assert.True(obj.台帳ＤＢ登録(True, False, New C選挙人台帳管理.st名簿登録状況 With {.名簿登録日 = str名簿登録日, .登録区分 = "1", .取り込み元 = "01"}))
-    End Sub
-
     Private Shared Sub 二つの台帳()
         台帳作成("2024/04/01", "1,01,1,1,1,山田,1", "2,01,2,1,1,鈴木,0", "3,02,1,1,1,佐藤,0")
         台帳作成("2024/10/01", "1,01,1,1,1,山田,0")

@@ -7,20 +7,7 @@ Imports iClassLibrary
 Public Class 登録者メンテナンスTests
 
     '名簿登録日ごとに同じ3人の台帳を作る(1 山田太郎は11条)
-    Private Shared Sub 台帳作成(ByVal ParamArray str名簿登録日() As String)
-        Dim obj As New C選挙人台帳管理
-        Dim bln As Boolean
-        For Each str日付 As String In str名簿登録日
-            Assert.True(obj.BeginTrans())
-            For Each s As String In {"1,山田　太郎,ヤマダ　タロウ,1", "2,山田　花子,ヤマダ　ハナコ,0", "3,鈴木　一郎,スズキ　イチロウ,0"}
-                Dim str() As String = s.Split(","c)
-                Assert.True(obj.選挙人台帳登録(New C選挙人台帳管理.st選挙人 With {.台帳番号 = str(0), .投票区コード = "01", .氏名 = str(1), .カナ = str(2),
-                                                                           .生年月日 = "1980/01/01", .第１１条フラグ = str(3)}, False, bln))
-            Next
-            Assert.True(obj.CommitTrans())
-            Assert.True(obj.台帳ＤＢ登録(True, False, New C選挙人台帳管理.st名簿登録状況 With {.名簿登録日 = str日付, .登録区分 = "1", .取り込み元 = "01"}))
-        Next
-    End Sub
+    Private Shared ReadOnly 三人() As String = {"1,01,,,,山田　太郎,1,ヤマダ　タロウ", "2,01,,,,山田　花子,0,ヤマダ　ハナコ", "3,01,,,,鈴木　一郎,0,スズキ　イチロウ"}
 
     '台帳ＤＢ番号ごとの台帳番号:１１条ＤＶ抹消転出
     Private Shared Function フラグ() As String()
@@ -28,16 +15,11 @@ Public Class 登録者メンテナンスTests
             .Cast(Of DataRow).Select(Function(r) CStr(r(0) & "-" & r(1) & ":" & r(2) & r(3) & r(4) & r(5))).ToArray()
     End Function
 
-    Private Shared Function ファイル(ByVal strフォルダ As String, ByVal ParamArray str行() As String) As String
-        Dim strPath As String = IO.Path.Combine(strフォルダ, "list.csv")
-        IO.File.WriteAllText(strPath, String.Join(vbCrLf, str行) & vbCrLf, Text.Encoding.GetEncoding("Shift_JIS"))
-        Return strPath
-    End Function
-
     <Fact>
     Public Sub 個別変更は台帳の選挙人を氏名で探してフラグを変更する()
         開始()
-        台帳作成("2024/04/01", "2024/10/01")
+        台帳作成("2024/04/01", 三人)
+        台帳作成("2024/10/01", 三人)
         Using frm As New frm名簿データ個別更新
             frm.Show()
             Assert.Equal({"令和6年10月1日  (3件)", "令和6年4月1日  (3件)"}, frm.cbo名簿登録日.Items.Cast(Of String).ToArray())
@@ -64,10 +46,11 @@ Public Class 登録者メンテナンスTests
     <Fact>
     Public Sub 一括更新はファイルの台帳番号の選挙人のフラグを設定し台帳にない行を知らせる()
         Dim strフォルダ As String = 開始()
-        台帳作成("2024/04/01", "2024/10/01")
+        台帳作成("2024/04/01", 三人)
+        台帳作成("2024/10/01", 三人)
         Using frm As New frm名簿データ一括更新
             frm.Show()
-            frm.txtファイル.Text = ファイル(strフォルダ, "2,山田　花子", "", "9,いない人", """3""")
+            frm.txtファイル.Text = ファイル(strフォルダ, "list.csv", "2,山田　花子", "", "9,いない人", """3""")
             メッセージ応答()
             frm.cmd更新.PerformClick()
             frm.cbo名簿登録日.SelectedIndex = 0
@@ -78,7 +61,7 @@ Public Class 登録者メンテナンスTests
             Assert.Equal({"2-2:0100", "2-3:0100"}, フラグ().Skip(4).ToArray())
 
             '解除
-            frm.txtファイル.Text = ファイル(strフォルダ, "3")
+            frm.txtファイル.Text = ファイル(strフォルダ, "list.csv", "3")
             frm.opt解除.Checked = True
             メッセージ応答(DialogResult.Yes)
             メッセージ応答()
@@ -96,13 +79,13 @@ Public Class 登録者メンテナンスTests
     <Fact>
     Public Sub 一括更新はデータベースのエラーのとき1人も更新しない()
         Dim strフォルダ As String = 開始()
-        台帳作成("2024/04/01")
+        台帳作成("2024/04/01", 三人)
         Assert.True(idb_Win.DBExecute("CREATE TRIGGER [t] BEFORE UPDATE ON [選挙人台帳] WHEN NEW.[台帳番号] = '3' BEGIN SELECT RAISE(ABORT, 'ng'); END", Nothing, 0))
         Using frm As New frm名簿データ一括更新
             frm.Show()
             frm.cbo名簿登録日.SelectedIndex = 0
             frm.opt抹消.Checked = True
-            frm.txtファイル.Text = ファイル(strフォルダ, "1", "2", "3")
+            frm.txtファイル.Text = ファイル(strフォルダ, "list.csv", "1", "2", "3")
             メッセージ応答(DialogResult.Yes)
             メッセージ応答()
             frm.cmd更新.PerformClick()
@@ -115,7 +98,7 @@ Public Class 登録者メンテナンスTests
     <Fact>
     Public Sub 更新の権限がない使用者は選挙人を見るだけでフラグを変えられない()
         Dim strフォルダ As String = 開始(False)
-        台帳作成("2024/04/01")
+        台帳作成("2024/04/01", 三人)
         Using frm As New frm名簿データ個別更新
             frm.Show()
             frm.cbo名簿登録日.SelectedIndex = 0
@@ -128,7 +111,7 @@ Public Class 登録者メンテナンスTests
         Using frm As New frm名簿データ一括更新
             frm.Show()
             frm.cbo名簿登録日.SelectedIndex = 0
-            frm.txtファイル.Text = ファイル(strフォルダ, "2")
+            frm.txtファイル.Text = ファイル(strフォルダ, "list.csv", "2")
             Assert.False(frm.cmd更新.Enabled)
             frm.cmd更新.PerformClick()
         End Using

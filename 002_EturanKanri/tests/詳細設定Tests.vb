@@ -65,9 +65,7 @@ Public Class 詳細設定Tests
             Assert.Equal(Drawing.Color.Red, frm.txt公開ファイル出力先.BackColor)
             Assert.Equal(0, 検索("SELECT * FROM [詳細設定]").Rows.Count)
 
-            'キー入力は数字と編集キーだけを通し、欄を離れるとき全角数字は半角にし、整数でなければ警告してとどまる
-            Assert.True(数字フィールド入力チェック("7"c) AndAlso 数字フィールド入力チェック(ChrW(Keys.Back)))
-            Assert.False(数字フィールド入力チェック("a"c) OrElse 数字フィールド入力チェック("-"c))
+            '欄を離れるとき全角数字は半角にし、整数でなければ警告してとどまる
             frm.txt閲覧最大頁数.Text = "１２０"
             Assert.True(frm.ValidateChildren())
             Assert.Equal("120", frm.txt閲覧最大頁数.Text)

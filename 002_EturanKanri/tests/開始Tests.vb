@@ -32,34 +32,30 @@ Public Class 開始Tests
     <Fact>
     Public Sub ボタンのクリックで操作ログを使用者ごとの連番で書く()
         開始()
-        Using frm As New Form With {.Name = "frmテスト"}
-            Dim cmd As New CustomButton With {.Name = "cmd実行"}
-            Dim pnl As New Panel
-            pnl.Controls.Add(cmd)
-            frm.Controls.Add(pnl)
-            frm.Show()
-            cmd.PerformClick()
-            cmd.PerformClick()
-            gobjユーザー.ユーザーID = "other"
-            cmd.PerformClick()
-        End Using
-        Dim dt As DataTable = 検索("SELECT [a_jcd],[a_sqn],[a_frm],[a_process],[a_operation] FROM [senacclog] ORDER BY [a_jcd] DESC,[a_sqn]")
-        Assert.Equal(3, dt.Rows.Count)
-        Assert.Equal({"tester", "1", "frmテスト", "cmd実行", "操作"}, 行(dt.Rows(0)))
-        Assert.Equal({"tester", "2", "frmテスト", "cmd実行", "操作"}, 行(dt.Rows(1)))
-        Assert.Equal({"other", "1", "frmテスト", "cmd実行", "操作"}, 行(dt.Rows(2)))
-
-        '検索の行は検索した値を持つ
-        メッセージ応答()     'ログファイル出力先なし
-        メッセージ応答()     '閲覧ログなし
+        For i As Integer = 1 To 5
+            メッセージ応答()     'ログファイル出力先なし、期間なし(3回)、閲覧ログなし
+        Next
         Using frm As New frm帳表出力
             frm.Show()
+            frm.txt日付開始.Text = ""
+            frm.txt日付終了.Text = ""
+            frm.cmd名簿閲覧状況出力.PerformClick()
+            frm.cmd名簿閲覧状況出力.PerformClick()
+            gobjユーザー.ユーザーID = "other"
+            frm.cmd名簿閲覧状況出力.PerformClick()
+
+            '検索の行は検索した値を持つ
             frm.txt日付開始.Text = "令和8年12月1日"
             frm.txt日付終了.Text = "令和8年12月15日"
             frm.cmd名簿閲覧状況出力.PerformClick()
         End Using
         Assert.Equal(0, 未応答数)
-        dt = 検索("SELECT [a_query] FROM [senacclog] WHERE [a_operation] = '検索' AND [a_frm] = 'frm帳表出力' ORDER BY [a_sqn] DESC")
+        Dim dt As DataTable = 検索("SELECT [a_jcd],[a_sqn],[a_frm],[a_process],[a_operation] FROM [senacclog] WHERE [a_operation] = '操作' ORDER BY [a_jcd] DESC,[a_sqn]")
+        Assert.Equal(4, dt.Rows.Count)
+        Assert.Equal({"tester", "2", "frm帳表出力", "cmd名簿閲覧状況出力", "操作"}, 行(dt.Rows(0)))
+        Assert.Equal({"tester", "3", "frm帳表出力", "cmd名簿閲覧状況出力", "操作"}, 行(dt.Rows(1)))
+        Assert.Equal({"other", "1", "frm帳表出力", "cmd名簿閲覧状況出力", "操作"}, 行(dt.Rows(2)))
+        dt = 検索("SELECT [a_query] FROM [senacclog] WHERE [a_operation] = '検索' AND [a_jcd] = 'other'")
         Assert.Contains("WHERE ('2026/12/01' = '' OR L.[閲覧日] >= '2026/12/01') AND ('2026/12/15' = '' OR L.[閲覧日] <= '2026/12/15')", CStr(dt.Rows(0)(0)))
     End Sub
 

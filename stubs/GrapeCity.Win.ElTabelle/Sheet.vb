@@ -108,7 +108,7 @@ Public Class Sheet
             For Each caption As String In value.Captions
                 lines = Math.Max(lines, caption.Split(ChrW(10)).Length)
             Next
-            mHeaderHeight = If(value.HeaderHeight >= 0, value.HeaderHeight, lines * Font.Height + 8)
+            mHeaderHeight = lines * Font.Height + 8
             mRowHeaderWidth = If(value.RowHeaderWidth >= 0, value.RowHeaderWidth, 40)
             mActiveCol = -1 : mActiveRow = -1 : mTopRow = 0 : mLeftX = 0
             MaxRows = value.RowCount

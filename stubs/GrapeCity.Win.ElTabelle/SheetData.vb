@@ -9,8 +9,7 @@ Imports System.Globalization
 ''' columns: column count (default: the number of captions). rows: rows at start (default 1).
 ''' captions, widths (pixels, default 80) and align (L, C or R; default L): one entry per column,
 ''' joined by "|"; "\n" in a caption breaks the line. hidden: hidden column indexes joined by "|".
-''' rowheight, headerheight (column header height) and rowheader (row header width, 0 = none):
-''' pixels, optional.
+''' rowheight and rowheader (row header width, 0 = none): pixels, optional.
 ''' </summary>
 <TypeConverter(GetType(SheetDataConverter))>
 Public Class SheetData
@@ -21,7 +20,6 @@ Public Class SheetData
     Friend Aligns As AlignHorizontal() = {}
     Friend Hidden As New List(Of Integer)
     Friend RowHeight As Integer = -1
-    Friend HeaderHeight As Integer = -1
     Friend RowHeaderWidth As Integer = -1
 
     Friend Shared Function Parse(ByVal text As String) As SheetData
@@ -45,7 +43,6 @@ Public Class SheetData
                         If s.Trim() <> "" Then data.Hidden.Add(Number(s))
                     Next
                 Case "rowheight" : data.RowHeight = Number(value)
-                Case "headerheight" : data.HeaderHeight = Number(value)
                 Case "rowheader" : data.RowHeaderWidth = Number(value)
                 Case Else : Throw New FormatException("SheetData: unknown key in '" & part & "'.")
             End Select
@@ -67,28 +64,9 @@ Public Class SheetData
     Private Shared Function Number(ByVal s As String) As Integer
         Return Integer.Parse(s.Trim(), NumberStyles.Integer, CultureInfo.InvariantCulture)
     End Function
-
-    Public Overrides Function ToString() As String
-        Dim hiddenText As New List(Of String)
-        For Each h As Integer In Hidden
-            hiddenText.Add(h.ToString(CultureInfo.InvariantCulture))
-        Next
-        Dim widthText As New List(Of String)
-        Dim alignText As New List(Of String)
-        For i As Integer = 0 To ColumnCount - 1
-            widthText.Add(Widths(i).ToString(CultureInfo.InvariantCulture))
-            alignText.Add(If(Aligns(i) = AlignHorizontal.Right, "R", If(Aligns(i) = AlignHorizontal.Center, "C", "L")))
-        Next
-        Dim s As String = String.Format(CultureInfo.InvariantCulture, "columns={0};rows={1};captions={2};widths={3};align={4};hidden={5}",
-            ColumnCount, RowCount, String.Join("|", Captions).Replace(vbLf, "\n"), String.Join("|", widthText), String.Join("|", alignText), String.Join("|", hiddenText))
-        If RowHeight >= 0 Then s &= ";rowheight=" & RowHeight.ToString(CultureInfo.InvariantCulture)
-        If HeaderHeight >= 0 Then s &= ";headerheight=" & HeaderHeight.ToString(CultureInfo.InvariantCulture)
-        If RowHeaderWidth >= 0 Then s &= ";rowheader=" & RowHeaderWidth.ToString(CultureInfo.InvariantCulture)
-        Return s
-    End Function
 End Class
 
-''' <summary>Turns the layout string of a .resx entry into a SheetData and back.</summary>
+''' <summary>Turns the layout string of a .resx entry into a SheetData.</summary>
 Public Class SheetDataConverter
     Inherits TypeConverter
 
@@ -99,15 +77,6 @@ Public Class SheetDataConverter
     Public Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object) As Object
         If TypeOf value Is String Then Return SheetData.Parse(CStr(value))
         Return MyBase.ConvertFrom(context, culture, value)
-    End Function
-
-    Public Overrides Function CanConvertTo(ByVal context As ITypeDescriptorContext, ByVal destinationType As Type) As Boolean
-        Return destinationType Is GetType(String) OrElse MyBase.CanConvertTo(context, destinationType)
-    End Function
-
-    Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object, ByVal destinationType As Type) As Object
-        If destinationType Is GetType(String) AndAlso TypeOf value Is SheetData Then Return value.ToString()
-        Return MyBase.ConvertTo(context, culture, value, destinationType)
     End Function
 End Class
 

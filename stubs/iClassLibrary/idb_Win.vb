@@ -1,7 +1,7 @@
 ' Stand-in for the vendor's common library iClassLibrary (outside library, not available here):
 ' idb_Win, the database access that the program makes, together with the SQL Server behind it.
 ' Every statement runs on a SQLite database file through Mono.Data.Sqlite; only the two T-SQL
-' forms that SQLite lacks are rewritten: table hints such as WITH (UPDLOCK) are dropped, and
+' forms that SQLite lacks are rewritten: the table hint WITH (UPDLOCK) is dropped, and
 ' ISNULL( becomes IFNULL( (text inside '...' literals and comments is left alone).
 Option Strict On
 
@@ -22,11 +22,7 @@ Public Class idb_Win
     Private Shared mConnection As SqliteConnection
     Private Shared mTransaction As SqliteTransaction
 
-    Private Const TABLE_HINT As String =
-        "(?:NOLOCK|UPDLOCK|ROWLOCK|HOLDLOCK|PAGLOCK|TABLOCKX?|XLOCK|NOWAIT|READPAST|" &
-        "READCOMMITTED|READUNCOMMITTED|REPEATABLEREAD|SERIALIZABLE)"
-    Private Shared ReadOnly mHintPattern As New Regex(
-        "\s*\bWITH\s*\(\s*" & TABLE_HINT & "(?:\s*,?\s*" & TABLE_HINT & ")*\s*\)", RegexOptions.IgnoreCase)
+    Private Shared ReadOnly mHintPattern As New Regex("\s*\bWITH\s*\(UPDLOCK\)", RegexOptions.IgnoreCase)
     Private Shared ReadOnly mIsNullPattern As New Regex("\bISNULL(\s*\()", RegexOptions.IgnoreCase)
     ' '...' literals and comments, which the rewriting leaves alone
     Private Shared ReadOnly mLiteralPattern As New Regex("('(?:[^']|'')*'|--[^\n]*|/\*[\s\S]*?\*/)")
@@ -198,7 +194,7 @@ Public Class idb_Win
         Return Convert.ToString(value, Globalization.CultureInfo.InvariantCulture)
     End Function
 
-    ' Drops table hints and turns ISNULL( into IFNULL(, outside literals and comments.
+    ' Drops WITH (UPDLOCK) and turns ISNULL( into IFNULL(, outside literals and comments.
     Private Shared Function Rewrite(ByVal strSql As String) As String
         Dim parts As String() = mLiteralPattern.Split(strSql)
         For i As Integer = 0 To parts.Length - 1 Step 2
