@@ -5,7 +5,7 @@ Public Class frmベース
     Protected 正常背景色 As System.Drawing.Color = Drawing.Color.Empty
     Protected 選択背景色 As System.Drawing.Color = Drawing.Color.PaleGreen
     ''' <summary>
-    ''' Row height used by 一覧クリア; a negative value leaves row heights unchanged.
+    ''' The height of one list row, set by each form for the rows it fills.
     ''' </summary>
     Protected 一覧１行高さ As Integer = 0
     Public Sub New()
@@ -66,8 +66,8 @@ Public Class frmベース
             .MaxRows = int一覧行数
 
             '行の高さ設定(-1:変更しない)
-            If 一覧１行高さ >= 0 Then
-                .Rows.SetAllRowsHeight(一覧１行高さ)
+            If int１行の高さ >= 0 Then
+                .Rows.SetAllRowsHeight(int１行の高さ)
             End If
 
             .RowHeaders.Font = .Font

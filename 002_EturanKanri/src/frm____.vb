@@ -387,6 +387,8 @@ Partial Public Class frm申出一覧
                             strメッセージ = "修正する閲覧申出を選択してください。"
                         Case frm申出登録.処理モードenum.削除
                             strメッセージ = "削除する閲覧申出を選択してください。"
+                        Case frm申出登録.処理モードenum.参照
+                            strメッセージ = "参照する閲覧申出を選択してください。"
                     End Select
                 End If
         End Select

@@ -77,18 +77,22 @@ Public Class frmホストデータ取り込み
 
         mobj項目設定管理 = New Cホスト項目設定管理()
         With mobj項目設定管理
-            str設定状況 = .初期設定()
-            If Not str設定状況 Then
-                strメッセージ = .エラー内容
+            If str設定状況 Then
+                str設定状況 = .初期設定()
+                If Not str設定状況 Then
+                    strメッセージ = .エラー内容
+                End If
             End If
         End With
 
         'その他の必要な処理
         obj選挙人台帳管理 = New C選挙人台帳管理()
         With obj選挙人台帳管理
-            str設定状況 = .名簿閲覧ＤＢ台帳データ存在チェック(mbln名簿閲覧ＤＢ内名簿データあり)
-            If Not str設定状況 Then
-                strメッセージ = .エラー内容
+            If str設定状況 Then
+                str設定状況 = .名簿閲覧ＤＢ台帳データ存在チェック(mbln名簿閲覧ＤＢ内名簿データあり)
+                If Not str設定状況 Then
+                    strメッセージ = .エラー内容
+                End If
             End If
         End With
 
@@ -213,10 +217,11 @@ Public Class frmホストデータ取り込み
                 strメッセージ = メッセージ編集(strメッセージ, .エラー内容)
             Else
                 bln設定状況 = True
-                ' With zero items this still returns True, with the message set and the grid
-                ' unchanged.
+                ' With zero items this returns False, with the message set and the grid emptied.
                 If .取込項目件数 = 0 Then
                     strメッセージ = "ホスト取込項目のマスタデータが登録されていません。"
+                    bln設定状況 = False
+                    Call 一覧クリア(elt設定, 0, -1)
                 Else
                     Call 一覧クリア(elt設定, .取込項目件数, -1)
 

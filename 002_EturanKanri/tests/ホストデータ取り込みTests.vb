@@ -57,6 +57,16 @@ Public Class ホストデータ取り込みTests
             Assert.Equal("2", frm.elt設定(該当値, 12).Text)
             Assert.Equal(2, frm.elt設定(型, 10).Value)
         End Using
+
+        '日付形式のマスタがないと後の処理が済んでもエラーを表示し、取り込みはできない
+        Assert.True(iClassLibrary.idb_Win.DBExecute("DELETE FROM [ホスト取込日付形式]", Nothing, 0))
+        Using frm As New frmホストデータ取り込み
+            メッセージ応答()
+            frm.Show()
+            Application.DoEvents()
+            Assert.Equal("日付形式のマスタデータが登録されていません。", 表示メッセージ(1))
+            Assert.False(frm.cmd取り込み.Enabled)
+        End Using
         Assert.Equal(0, 未応答数)
     End Sub
 
