@@ -51,7 +51,7 @@ Public Class frmホストデータ取り込み
 
 
     'Sheetのクリックイベント
-    Private Sub elt項目名_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles elt設定.Click
+    Private Sub elt設定_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles elt設定.Click
         Call 一覧行選択(elt設定)
     End Sub
 
@@ -62,24 +62,24 @@ Public Class frmホストデータ取り込み
 
 
     Private Sub frmホストデータ取り込み_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
-        Dim str設定状況 As Boolean
+        Dim bln設定状況 As Boolean
         Dim strメッセージ As String = ""
         Dim obj選挙人台帳管理 As C選挙人台帳管理
 
         'クラス処理
         mobjホストデータ管理 = New Cホストデータ管理()
         With mobjホストデータ管理
-            str設定状況 = .初期設定()
-            If Not str設定状況 Then
+            bln設定状況 = .初期設定()
+            If Not bln設定状況 Then
                 strメッセージ = .エラー内容
             End If
         End With
 
         mobj項目設定管理 = New Cホスト項目設定管理()
         With mobj項目設定管理
-            If str設定状況 Then
-                str設定状況 = .初期設定()
-                If Not str設定状況 Then
+            If bln設定状況 Then
+                bln設定状況 = .初期設定()
+                If Not bln設定状況 Then
                     strメッセージ = .エラー内容
                 End If
             End If
@@ -88,22 +88,22 @@ Public Class frmホストデータ取り込み
         'その他の必要な処理
         obj選挙人台帳管理 = New C選挙人台帳管理()
         With obj選挙人台帳管理
-            If str設定状況 Then
-                str設定状況 = .名簿閲覧ＤＢ台帳データ存在チェック(mbln名簿閲覧ＤＢ内名簿データあり)
-                If Not str設定状況 Then
+            If bln設定状況 Then
+                bln設定状況 = .名簿閲覧ＤＢ台帳データ存在チェック(mbln名簿閲覧ＤＢ内名簿データあり)
+                If Not bln設定状況 Then
                     strメッセージ = .エラー内容
                 End If
             End If
         End With
 
-        If str設定状況 Then
-            str設定状況 = 取込設定表示(strメッセージ)
+        If bln設定状況 Then
+            bln設定状況 = 取込設定表示(strメッセージ)
         End If
-        If str設定状況 Then
-            str設定状況 = 取込項目設定表示(optデータ種別_新規.Checked(), strメッセージ)
+        If bln設定状況 Then
+            bln設定状況 = 取込項目設定表示(optデータ種別_新規.Checked(), strメッセージ)
         End If
 
-        If str設定状況 Then
+        If bln設定状況 Then
             elt設定.EditType = GrapeCity.Win.ElTabelle.EditType.OverType
             ' The designer leaves 設定更新 and 取り込み disabled. Without DB update rights only the test
             ' read is available.
@@ -143,11 +143,11 @@ Public Class frmホストデータ取り込み
     End Sub
 
     '名簿閲覧ＤＢ内に、変更なしの保管済データがあるかどうかにより、取込設定を変更できないようにする。
-    Private Sub 画面状態設定(ByVal bln設定変更可 As Boolean)
+    Private Sub 画面状態設定(ByVal bln仮登録必須 As Boolean)
         ' Called with the negation of "roll data exists". When the roll database has no roll data,
         ' 仮登録 is forced on and cannot be cleared.
         With chkテキスト取込
-            If bln設定変更可 Then
+            If bln仮登録必須 Then
                 .Checked = True
                 .Enabled = False
             Else
@@ -533,16 +533,16 @@ Public Class frmホストデータ取り込み
     Private Sub 一覧項目設定値取得(ByRef obj項目設定管理 As Cホスト項目設定管理)
         Dim int行 As Integer
         Dim obj設定 As Cホスト項目設定管理.st項目設定
-        Dim bln登録日前への末尾追加 As Boolean
-        Dim bln頁前末尾追加 As Boolean
+        Dim bln住所１あり As Boolean
+        Dim bln住所２あり As Boolean
 
         With obj項目設定管理
             .設定クリア()
             .オプション_日付エラー修正 = chk日付エラー修正.Checked
         End With
 
-        bln登録日前への末尾追加 = False
-        bln頁前末尾追加 = False
+        bln住所１あり = False
+        bln住所２あり = False
 
         For int行 = 0 To elt設定.MaxRows - 1
             ' Rows without an item code or a start position are left out, so a blank 先頭 means the
@@ -551,10 +551,10 @@ Public Class frmホストデータ取り込み
             AndAlso elt設定(col.先頭, int行).Text <> "" Then
                 obj設定.str項目CD = elt設定(col.項目CD, int行).Text
                 If obj設定.str項目CD = "102" Then
-                    bln登録日前への末尾追加 = True
+                    bln住所１あり = True
                 End If
                 If obj設定.str項目CD = "103" Then
-                    bln頁前末尾追加 = True
+                    bln住所２あり = True
                 End If
 
                 obj設定.str項目名 = elt設定(col.項目名, int行).Text
@@ -586,7 +586,7 @@ Public Class frmホストデータ取り込み
         If (chk住所１分割.Checked) Then
             ' Address-1 splitting is enabled only when item 102 is in the layout and item 103 is
             ' not, whatever the checkbox says.
-            If (bln登録日前への末尾追加 AndAlso Not bln頁前末尾追加) Then
+            If (bln住所１あり AndAlso Not bln住所２あり) Then
                 obj項目設定管理.オプション_住所１分割 = True
             Else
                 obj項目設定管理.オプション_住所１分割 = False
@@ -659,7 +659,7 @@ Public Class frmホストデータ取り込み
         Dim int項目順 As Integer
 
         For int項目順 = 0 To elt設定.MaxRows - 1
-            If elt設定(0, int項目順).Text <> "" Then
+            If elt設定(col.項目CD, int項目順).Text <> "" Then
 
                 ' The array is sized to the current row index, so entries keep their grid
                 ' positions.
@@ -721,7 +721,7 @@ Public Class frmホストデータ取り込み
 
     Private Sub cmd参照_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmd参照.Click
         With New Cファイルダイアログ()
-            Dim strEmpty As String = ""
+            Dim strパス As String = ""
             Dim str現在値親フォルダ As String = ""
             Dim str現在値 As String = txtデータファイル.Text
             Dim int位置 As Integer = str現在値.LastIndexOf("\")
@@ -730,8 +730,8 @@ Public Class frmホストデータ取り込み
             ' folder.
             If int位置 > 0 Then str現在値親フォルダ = str現在値.Substring(0, int位置)
 
-            If .ファイル選択(str現在値親フォルダ, strEmpty) Then
-                txtデータファイル.Text = strEmpty
+            If .ファイル選択(str現在値親フォルダ, strパス) Then
+                txtデータファイル.Text = strパス
             ElseIf .strエラー情報 <> "" Then
                 メッセージ表示_エラー("ファイル選択時にエラーが発生しました" & vbCrLf & "(" & .strエラー情報 & ")", "")
             End If
@@ -1021,7 +1021,7 @@ Public Class frmホストデータ取り込み
         Dim str取込データファイル名 As String = txtデータファイル.Text
 
         Dim int取込開始行番号 As Integer = 1
-        Dim int取込件数 As Integer = -1
+        Dim int取込終了行番号 As Integer = -1
 
         If IsNumeric(txt取り込み開始行.Text) Then
             int取込開始行番号 = CInt(txt取り込み開始行.Text)
@@ -1030,7 +1030,7 @@ Public Class frmホストデータ取り込み
             ' The end line is inclusive: start 5 with a count of 1000 gives 1004. With a blank
             ' count it stays -1, which no line number ever equals, so reading runs to the end of
             ' the file.
-            int取込件数 = int取込開始行番号 + CInt(txt取り込み行数.Text) - 1
+            int取込終了行番号 = int取込開始行番号 + CInt(txt取り込み行数.Text) - 1
         End If
 
         '初期化
@@ -1097,7 +1097,7 @@ Public Class frmホストデータ取り込み
                     ' The viewer opens only after the file has opened, so an open failure shows no
                     ' viewer.
                     Call 取込データ参照画面表示(mobj項目設定管理.項目名配列)
-                    blnチェック状況 = テキスト読み込み実行(int取込開始行番号, int取込件数, mobj項目設定管理, objホストデータ, obj選挙人台帳管理, strメッセージ)
+                    blnチェック状況 = テキスト読み込み実行(int取込開始行番号, int取込終了行番号, mobj項目設定管理, objホストデータ, obj選挙人台帳管理, strメッセージ)
                     ' The data file is closed before the commit or rollback below.
                     .Close()
 
@@ -1368,11 +1368,9 @@ Public Class frmホストデータ取り込み
     End Sub
 
     Private Sub lbl先頭でソート_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbl先頭でソート.Click
-        Dim item取込設定 As GrapeCity.Win.ElTabelle.SortItem()
         ' Sorts by start position, ascending.
-        item取込設定 = New GrapeCity.Win.ElTabelle.SortItem() _
-                {New GrapeCity.Win.ElTabelle.SortItem(col.先頭, False, GrapeCity.Win.ElTabelle.SortOrder.Ascending)}
-        elt設定.Sort(item取込設定)
+        elt設定.Sort(New GrapeCity.Win.ElTabelle.SortItem() _
+                {New GrapeCity.Win.ElTabelle.SortItem(col.先頭, False, GrapeCity.Win.ElTabelle.SortOrder.Ascending)})
 
     End Sub
 
