@@ -137,8 +137,6 @@ Public Class frm帳表出力
         Dim str閲覧日開始 As String = ""
         Dim str閲覧日終了 As String = ""
 
-        Dim strAktFile As String = ""
-
         ' Temporary workbook under the application folder. The PRTTEMP folder must already exist
         ' there.
         strTempFile = My.Application.Info.DirectoryPath + cTempFolder + cTempFile
@@ -180,8 +178,7 @@ Public Class frm帳表出力
         Try
             ' The temporary file is removed in every outcome, including a cancelled save, so only
             ' the copy made in SaveData is kept. Dir returns "" when the file is missing.
-            strAktFile = Dir(strTempFile, FileAttribute.Normal)
-            If strAktFile <> "" Then
+            If Dir(strTempFile, FileAttribute.Normal) <> "" Then
                 Kill(strTempFile)
             End If
         Catch oExcept As Exception
@@ -251,14 +248,11 @@ Public Class frm帳表出力
 
         ' Stays -1 when the search fails, which the caller treats as an error.
         Dim lngRecCnt As Integer = -1
-        Dim bln出力結果 As Boolean = False
-        Dim strWhere As String = ""
-        Dim strLogString As String = ""
 
         With mobj閲覧ログ管理
             .処理モード = C閲覧ログ管理.処理モードenum.閲覧詳細ログ
             '＜＜閲覧ログ情報検索＞＞
-            If .閲覧ログ検索(str閲覧日開始, str閲覧日終了, strWhere, strLogString) = False Then
+            If .閲覧ログ検索(str閲覧日開始, str閲覧日終了, "", "") = False Then
                 strメッセージ = "閲覧ログ情報の取得でエラーが発生しました。"
                 strメッセージ = メッセージ編集(strメッセージ, .エラー内容)
             Else
@@ -270,8 +264,7 @@ Public Class frm帳表出力
                         strメッセージ = "入力された日付範囲の閲覧ログは登録されていません。"
                     Case Else
                         'Excel出力
-                        bln出力結果 = OutputExcel(strファイルパス, strメッセージ)
-                        If bln出力結果 = False Then
+                        If OutputExcel(strファイルパス, strメッセージ) = False Then
                             '異常終了
                             lngRecCnt = -1
                         End If
@@ -335,10 +328,9 @@ Public Class frm帳表出力
             Dim colX As col
 
             Dim st閲覧ログ As C閲覧ログ管理.st閲覧ログ
-            Dim strHakkoNengappi As String
+            Dim strShinseiNengappi As String
             Dim strShinseiRenban As String
             Dim strHanniJoho As String
-            Dim intLogCnt As Integer
 
             Dim item() As st詳細ログ
 
@@ -365,7 +357,7 @@ Public Class frm帳表出力
                 For idx閲覧ログ As Integer = 0 To .閲覧ログ件数 - 1
 
                     st閲覧ログ = .閲覧ログ(idx閲覧ログ)
-                    strHakkoNengappi = st閲覧ログ.申請日
+                    strShinseiNengappi = st閲覧ログ.申請日
                     strShinseiRenban = st閲覧ログ.申請連番
                     strHanniJoho = ""
                     ' Range names are joined with "、", for example three names give "A、B、C". An
@@ -384,7 +376,7 @@ Public Class frm帳表出力
                         ' One detail log per viewer. Example: request number 7 and viewing number
                         ' 12 give "<folder>\<date>_007_012.log", where the date comes from
                         ' Day_Conv with "S".
-                        strFName = mstrログファイル出力先 & "\" & icom_Win.Day_Conv(strHakkoNengappi, "S") & "_" & _
+                        strFName = mstrログファイル出力先 & "\" & icom_Win.Day_Conv(strShinseiNengappi, "S") & "_" & _
                                     CType(strShinseiRenban, Integer).ToString("000") & "_" & _
                                     CType(st閲覧者情報.閲覧連番, Integer).ToString("000") & ".log"
 
@@ -406,35 +398,33 @@ Public Class frm帳表出力
 
                             ' Data rows start at 1 because row 0 holds the headers.
                             RowCount += 1
-                            ' Col 2
-                            objExcelCreator.Pos(2, RowCount).Value = st閲覧者情報.閲覧連番
-                            objExcelCreator.Pos(3, RowCount).Value = C日付.和暦変換(st閲覧者情報.閲覧日)
-                            objExcelCreator.Pos(4, RowCount).Value = st閲覧者情報.閲覧者氏名
-                            objExcelCreator.Pos(5, RowCount).Value = st閲覧者情報.閲覧者住所
-                            objExcelCreator.Pos(6, RowCount).Value = C日付.和暦変換(st閲覧者情報.閲覧抄本登録日)
-                            objExcelCreator.Pos(7, RowCount).Value = st閲覧者情報.閲覧者本人確認書類
-                            objExcelCreator.Pos(8, RowCount).Value = st閲覧者情報.閲覧者本人確認書類その他
-                            objExcelCreator.Pos(9, RowCount).Value = st閲覧者情報.ログイン時刻
-                            objExcelCreator.Pos(10, RowCount).Value = st閲覧者情報.ログアウト時刻
-                            objExcelCreator.Pos(0, RowCount).Value = icom_Win.Day_Conv(st閲覧ログ.申請日, "S")
-                            objExcelCreator.Pos(1, RowCount).Value = st閲覧ログ.申請連番
-                            objExcelCreator.Pos(16, RowCount).Value = st閲覧ログ.申出者氏名
-                            objExcelCreator.Pos(17, RowCount).Value = st閲覧ログ.申出者住所
-                            objExcelCreator.Pos(18, RowCount).Value = st閲覧ログ.閲覧目的名
-                            objExcelCreator.Pos(19, RowCount).Value = st閲覧ログ.閲覧事項利用目的
-                            objExcelCreator.Pos(20, RowCount).Value = strHanniJoho
-                            objExcelCreator.Pos(21, RowCount).Value = st閲覧ログ.責任者氏名
-                            objExcelCreator.Pos(22, RowCount).Value = st閲覧ログ.責任者住所
-                            objExcelCreator.Pos(23, RowCount).Value = st閲覧ログ.閲覧者事項
-                            objExcelCreator.Pos(24, RowCount).Value = st閲覧ログ.備考
+                            objExcelCreator.Pos(col.閲覧連番, RowCount).Value = st閲覧者情報.閲覧連番
+                            objExcelCreator.Pos(col.閲覧日, RowCount).Value = C日付.和暦変換(st閲覧者情報.閲覧日)
+                            objExcelCreator.Pos(col.閲覧者, RowCount).Value = st閲覧者情報.閲覧者氏名
+                            objExcelCreator.Pos(col.閲覧者住所, RowCount).Value = st閲覧者情報.閲覧者住所
+                            objExcelCreator.Pos(col.閲覧抄本登録日, RowCount).Value = C日付.和暦変換(st閲覧者情報.閲覧抄本登録日)
+                            objExcelCreator.Pos(col.閲覧者本人確認書類, RowCount).Value = st閲覧者情報.閲覧者本人確認書類
+                            objExcelCreator.Pos(col.閲覧者本人確認書類その他, RowCount).Value = st閲覧者情報.閲覧者本人確認書類その他
+                            objExcelCreator.Pos(col.ログイン時刻, RowCount).Value = st閲覧者情報.ログイン時刻
+                            objExcelCreator.Pos(col.ログアウト時刻, RowCount).Value = st閲覧者情報.ログアウト時刻
+                            objExcelCreator.Pos(col.閲覧申請日, RowCount).Value = icom_Win.Day_Conv(st閲覧ログ.申請日, "S")
+                            objExcelCreator.Pos(col.閲覧申請連番, RowCount).Value = st閲覧ログ.申請連番
+                            objExcelCreator.Pos(col.閲覧申出者, RowCount).Value = st閲覧ログ.申出者氏名
+                            objExcelCreator.Pos(col.閲覧申出者住所, RowCount).Value = st閲覧ログ.申出者住所
+                            objExcelCreator.Pos(col.閲覧目的名, RowCount).Value = st閲覧ログ.閲覧目的名
+                            objExcelCreator.Pos(col.閲覧事項利用目的, RowCount).Value = st閲覧ログ.閲覧事項利用目的
+                            objExcelCreator.Pos(col.閲覧対象範囲, RowCount).Value = strHanniJoho
+                            objExcelCreator.Pos(col.調査研究の責任者, RowCount).Value = st閲覧ログ.責任者氏名
+                            objExcelCreator.Pos(col.調査研究の責任者住所, RowCount).Value = st閲覧ログ.責任者住所
+                            objExcelCreator.Pos(col.閲覧者事項, RowCount).Value = st閲覧ログ.閲覧者事項
+                            objExcelCreator.Pos(col.閲覧申請備考, RowCount).Value = st閲覧ログ.備考
                             ' Guards the empty case, where log_idx is 0 but item has no element.
                             If 1 <= item.Length Then
-                                intLogCnt = log_idx
-                                objExcelCreator.Pos(11, RowCount).Value = item(intLogCnt).閲覧開始時刻
-                                objExcelCreator.Pos(12, RowCount).Value = item(intLogCnt).投票区コード
-                                objExcelCreator.Pos(13, RowCount).Value = item(intLogCnt).簿冊番号
-                                objExcelCreator.Pos(14, RowCount).Value = item(intLogCnt).頁番号
-                                objExcelCreator.Pos(15, RowCount).Value = item(intLogCnt).行番号
+                                objExcelCreator.Pos(col.表示開始時刻, RowCount).Value = item(log_idx).閲覧開始時刻
+                                objExcelCreator.Pos(col.投票区, RowCount).Value = item(log_idx).投票区コード
+                                objExcelCreator.Pos(col.簿冊, RowCount).Value = item(log_idx).簿冊番号
+                                objExcelCreator.Pos(col.頁, RowCount).Value = item(log_idx).頁番号
+                                objExcelCreator.Pos(col.行, RowCount).Value = item(log_idx).行番号
                             End If
 
                         Next
@@ -468,7 +458,7 @@ Public Class frm帳表出力
 
         ' Left unset when the text does not parse, and the calendar then opens without a preset
         ' date.
-        Dim Lop As Date
+        Dim dte選択日付 As Date
 
         'カレンダーオープン設定
         Dim objFrm As New frmカレンダー
@@ -487,8 +477,8 @@ Public Class frm帳表出力
 
         With objFrm
             'デフォルト日付設定
-            If C日付.TryParse(txtDate.Text, Lop) Then
-                .選択日付 = Lop
+            If C日付.TryParse(txtDate.Text, dte選択日付) Then
+                .選択日付 = dte選択日付
             End If
 
             'カレンダー表示
@@ -510,11 +500,11 @@ Public Class frm帳表出力
                                     ByRef strメッセージ As String) As Boolean
 
         ' An empty log folder setting counts as a failure, not only a failed settings search.
-        Dim objOthers管理 As New C詳細設定管理()
+        Dim obj詳細設定管理 As New C詳細設定管理()
 
         ログファイル出力先取得 = False
 
-        With objOthers管理
+        With obj詳細設定管理
             '＜＜詳細設定情報検索＞＞
             If .詳細設定検索() = False Then
                 strメッセージ = "詳細設定情報の取得でエラーが発生しました。"

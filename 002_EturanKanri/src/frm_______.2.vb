@@ -344,9 +344,8 @@ Partial Class frm使用者閲覧ログ
 
             ' セルポジション設定、描画再開
             With eltログ
-                ' Column 3 is col.閲覧申出者, so the cursor lands on the applicant cell of the first
-                ' row.
-                .ActivePosition = New Position(3, 0)
+                ' The cursor lands on the applicant cell of the first row.
+                .ActivePosition = New Position(col.閲覧申出者, 0)
                 ' Redraw is switched back on only here. The early returns above happen before it
                 ' is switched off.
                 .Redraw = True
@@ -417,10 +416,10 @@ Partial Class frm使用者閲覧ログ
     End Sub
 
     Private Sub cmd詳細ログ表示_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd詳細ログ表示.Click
-        ' Columns 0 and 1 are the hidden 申請連番 and 申請日. Every row of a group carries them, so any
-        ' selected row identifies its application. A blank key is treated as no selection.
-        Dim strSelect申請連番 As String = eltログ(0, eltログ.ActivePosition.Row).Text
-        Dim strSelect申請日 As String = eltログ(1, eltログ.ActivePosition.Row).Text
+        ' Every row of a group carries the hidden 申請連番 and 申請日, so any selected row identifies
+        ' its application. A blank key is treated as no selection.
+        Dim strSelect申請連番 As String = eltログ(col.非表示_申請連番, eltログ.ActivePosition.Row).Text
+        Dim strSelect申請日 As String = eltログ(col.非表示_申請日, eltログ.ActivePosition.Row).Text
         If strSelect申請連番.Length = 0 Then
             メッセージ表示_情報("詳細ログを表示する閲覧ログを選択してください。", "")
             Exit Sub

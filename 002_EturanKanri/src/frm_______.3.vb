@@ -141,11 +141,11 @@ Public Class frm公示用帳票出力
 
         '帳票作成処理
         Dim blnファイル作成 As Boolean = False
-        Dim strシート As String
+        Dim strメッセージ As String
         Dim strPrintFile As String
 
         strPrintFile = mobj帳票.作成ファイルパス & mobj帳票.作成ファイル名
-        strシート = ""
+        strメッセージ = ""
 
         If chkPreview.Checked = False And _
             chkPrint.Checked = False And _
@@ -159,16 +159,16 @@ Public Class frm公示用帳票出力
         'PrintFileの雛型を変更し、作成ファイルを作成する
         Select Case 帳票種類
             Case 帳票種類enum.公示用帳票
-                ' On failure strシート comes back holding the error message, which is shown below.
-                blnファイル作成 = 帳票ファイル作成(strシート)
+                ' On failure strメッセージ comes back holding the error message, which is shown below.
+                blnファイル作成 = 帳票ファイル作成(strメッセージ)
             Case 帳票種類enum.名簿閲覧状況一覧表
-                blnファイル作成 = 帳票ファイル作成_状況一覧表(strシート)
+                blnファイル作成 = 帳票ファイル作成_状況一覧表(strメッセージ)
         End Select
 
         Me.Cursor = System.Windows.Forms.Cursors.Default
 
         If blnファイル作成 = False Then
-            メッセージ表示_エラー(strシート, "")
+            メッセージ表示_エラー(strメッセージ, "")
         Else
             If chkPreview.Checked = True Then
                 Call PrintData(strPrintFile, True)

@@ -63,7 +63,7 @@ Public Class frm使用者閲覧詳細ログ
         Me.Close()
     End Sub
 
-    Private Sub frm使用者閲覧ログ_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm使用者閲覧詳細ログ_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.一覧１行高さ = 40
         '処理中カーソル（砂時計）
         Me.Cursor = Cursors.WaitCursor
@@ -216,7 +216,7 @@ Public Class frm使用者閲覧詳細ログ
     ''' <remarks></remarks>
     Private Function 閲覧ログ表示(ByVal str閲覧日開始 As String, ByVal str閲覧日終了 As String, ByRef strメッセージ As String) As Integer
         Dim lngログデータ件数 As Integer = -1
-        Dim lngデータ件数 As Integer = -1
+        Dim int行 As Integer = -1
         Dim lng増加行数 As Integer = 0
         Dim strerror As String = ""
 
@@ -250,20 +250,20 @@ Public Class frm使用者閲覧詳細ログ
             For inti As Integer = 0 To .閲覧ログ件数 - 1
                 Me.eltログ.MaxRows += 1
                 With .Item(inti)
-                    lngデータ件数 += 1
+                    int行 += 1
                     lng増加行数 += 1
                     '行見出し設定（申請情報）
-                    Me.eltログ.RowHeaders(lngデータ件数).Value = CDate(.申請日).ToString("yyyyMMdd") & vbCrLf & .申請連番
+                    Me.eltログ.RowHeaders(int行).Value = CDate(.申請日).ToString("yyyyMMdd") & vbCrLf & .申請連番
                     '行見出しに申請者の情報を設定
-                    Me.eltログ(col.閲覧申出者, lngデータ件数).Value = .申出者氏名 & vbCrLf & .申出者住所
-                    Dim inttmp日付 As Integer = lngデータ件数
+                    Me.eltログ(col.閲覧申出者, int行).Value = .申出者氏名 & vbCrLf & .申出者住所
+                    Dim int結合開始行 As Integer = int行
                     Dim strtmp申請日 As String = .申請日
                     Dim strtmp申請連番 As String = .申請連番
                     For intlp As Integer = 0 To .閲覧者情報.GetUpperBound(0)
                         '一覧に行追加
                         If intlp >= 1 Then
                             Me.eltログ.MaxRows += 1
-                            lngデータ件数 += 1
+                            int行 += 1
                         End If
                         '行の見出しを閲覧日で埋める
                         Dim struct閲覧一覧 As st詳細ログ() = Nothing
@@ -278,21 +278,20 @@ Public Class frm使用者閲覧詳細ログ
                         End If
 
                         Dim str閲覧日 As String = .閲覧者情報(intlp).閲覧日
-                        Me.eltログ(col.閲覧日, lngデータ件数).Value = C日付.和暦変換(str閲覧日, "")
-                        Me.eltログ(col.閲覧者, lngデータ件数).Value = .閲覧者情報(intlp).閲覧者氏名
-                        Dim inttmp行 As Integer = lngデータ件数
-                        Dim inttmp閲覧一覧行 As Integer = lngデータ件数
-                        For intKoma As Integer = 0 To struct閲覧一覧.GetUpperBound(0)
-                            Dim intコマ As Integer = intKoma
-                            If inttmp閲覧一覧行 > lngデータ件数 Then
-                                lngデータ件数 = inttmp閲覧一覧行
+                        Me.eltログ(col.閲覧日, int行).Value = C日付.和暦変換(str閲覧日, "")
+                        Me.eltログ(col.閲覧者, int行).Value = .閲覧者情報(intlp).閲覧者氏名
+                        Dim inttmp行 As Integer = int行
+                        Dim inttmp閲覧一覧行 As Integer = int行
+                        For intコマ As Integer = 0 To struct閲覧一覧.GetUpperBound(0)
+                            If inttmp閲覧一覧行 > int行 Then
+                                int行 = inttmp閲覧一覧行
                                 '詳細ログのコマ数だけ行を追加
                                 Me.eltログ.MaxRows += 1
                                 With Me.eltログ
-                                    .Rows(lngデータ件数 - 1).Height = CInt(Me.一覧１行高さ / 2)
-                                    .Rows(lngデータ件数).Height = CInt(Me.一覧１行高さ / 2)
-                                    .Merge(New GrapeCity.Win.ElTabelle.Range(col.閲覧日, inttmp行, col.閲覧日, lngデータ件数))
-                                    .Merge(New GrapeCity.Win.ElTabelle.Range(col.閲覧者, inttmp行, col.閲覧者, lngデータ件数))
+                                    .Rows(int行 - 1).Height = CInt(Me.一覧１行高さ / 2)
+                                    .Rows(int行).Height = CInt(Me.一覧１行高さ / 2)
+                                    .Merge(New GrapeCity.Win.ElTabelle.Range(col.閲覧日, inttmp行, col.閲覧日, int行))
+                                    .Merge(New GrapeCity.Win.ElTabelle.Range(col.閲覧者, inttmp行, col.閲覧者, int行))
                                 End With
                             End If
 
@@ -305,17 +304,17 @@ Public Class frm使用者閲覧詳細ログ
                         Next
                     Next
 
-                    If inttmp日付 <> lngデータ件数 Then
+                    If int結合開始行 <> int行 Then
 
                         'データ件数分だけ値をまとめる
                         With Me.eltログ
-                            .RowHeaders.Merge(New GrapeCity.Win.ElTabelle.Range(0, inttmp日付, 0, lngデータ件数))
-                            For inta As Integer = inttmp日付 To lngデータ件数
+                            .RowHeaders.Merge(New GrapeCity.Win.ElTabelle.Range(0, int結合開始行, 0, int行))
+                            For inta As Integer = int結合開始行 To int行
                                 .Rows(inta).Height = CInt(Me.一覧１行高さ / 2)
                             Next
 
                             '同一データ内の閲覧申出者をマージする
-                            .Merge(New GrapeCity.Win.ElTabelle.Range(col.閲覧申出者, inttmp日付, col.閲覧申出者, lngデータ件数))
+                            .Merge(New GrapeCity.Win.ElTabelle.Range(col.閲覧申出者, int結合開始行, col.閲覧申出者, int行))
                         End With
 
                     End If
@@ -325,7 +324,7 @@ Public Class frm使用者閲覧詳細ログ
 
             '「処理解除」を行う
             With Me.eltログ
-                .ActivePosition = New GrapeCity.Win.ElTabelle.Position(1, 0)
+                .ActivePosition = New GrapeCity.Win.ElTabelle.Position(col.閲覧申出者, 0)
                 .Redraw = True
             End With
         End With
