@@ -8,14 +8,14 @@ Public Class frm名簿データ一括更新
     Private Const 該当なし表示行数 As Integer = 20
 
     Private mobj選挙人台帳管理 As New C選挙人台帳管理
-    Private mst名簿登録状況() As C選挙人台帳管理.st名簿 = New C選挙人台帳管理.st名簿(-1) {}
+    Private mast名簿() As C選挙人台帳管理.st名簿 = New C選挙人台帳管理.st名簿(-1) {}
 
     Private Sub frm名簿データ一括更新_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '更新できない使用者は更新ボタンを使えない
         Me.cmd更新.Enabled = gobjユーザー.IsＤＢ更新可
         Me.txtファイル.Text = ""
         Dim strメッセージ As String = ""
-        If 名簿一覧表示(Me.cbo名簿登録日, mst名簿登録状況, strメッセージ) = False Then
+        If 名簿一覧表示(Me.cbo名簿登録日, mast名簿, strメッセージ) = False Then
             メッセージ表示_エラー(strメッセージ, "")
         End If
     End Sub
@@ -63,7 +63,7 @@ Public Class frm名簿データ一括更新
         For i As Integer = 0 To optフラグ.Length - 1
             If optフラグ(i).Checked Then enmフラグ = CType(i, C選挙人台帳管理.フラグenum)
         Next
-        Dim str名簿登録日 As String = mst名簿登録状況(Me.cbo名簿登録日.SelectedIndex).名簿登録日
+        Dim str名簿登録日 As String = mast名簿(Me.cbo名簿登録日.SelectedIndex).名簿登録日
         strメッセージ = "名簿登録日 " & C日付.和暦変換(str名簿登録日, "gy年M月d日") & " の台帳で、ファイルの " & str台帳番号.Length & " 人の「" & optフラグ(enmフラグ).Text &
                         "」を" & If(Me.opt設定.Checked, "設定", "解除") & "します。よろしいですか？"
         If メッセージ表示_確認(strメッセージ, "") = False Then Exit Sub

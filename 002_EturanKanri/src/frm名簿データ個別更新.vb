@@ -6,14 +6,14 @@ Public Class frm名簿データ個別更新
     ' 処理説明:	台帳の選挙人を1人探して１１条・ＤＶ・抹消・転出フラグを変更する
     '****************************************************************
     Private mobj選挙人台帳管理 As New C選挙人台帳管理
-    Private mst名簿登録状況() As C選挙人台帳管理.st名簿 = New C選挙人台帳管理.st名簿(-1) {}
+    Private mast名簿() As C選挙人台帳管理.st名簿 = New C選挙人台帳管理.st名簿(-1) {}
     Private mst選挙人() As C選挙人台帳管理.st選挙人 = New C選挙人台帳管理.st選挙人(-1) {}
 
     Private Sub frm名簿データ個別更新_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '更新できない使用者はフラグを見るだけ
         Me.grpフラグ.Enabled = gobjユーザー.IsＤＢ更新可
         Dim strメッセージ As String = ""
-        If 名簿一覧表示(Me.cbo名簿登録日, mst名簿登録状況, strメッセージ) = False Then
+        If 名簿一覧表示(Me.cbo名簿登録日, mast名簿, strメッセージ) = False Then
             メッセージ表示_エラー(strメッセージ, "")
         End If
         Call 選挙人クリア()
@@ -40,7 +40,7 @@ Public Class frm名簿データ個別更新
         End Select
 
         Me.Cursor = Cursors.WaitCursor
-        Dim bln結果 As Boolean = mobj選挙人台帳管理.選挙人検索(mst名簿登録状況(Me.cbo名簿登録日.SelectedIndex).名簿登録日, str台帳番号, str氏名, mst選挙人)
+        Dim bln結果 As Boolean = mobj選挙人台帳管理.選挙人検索(mast名簿(Me.cbo名簿登録日.SelectedIndex).名簿登録日, str台帳番号, str氏名, mst選挙人)
         Me.Cursor = Cursors.Default
         If bln結果 = False Then
             メッセージ表示_エラー(メッセージ編集("選挙人の検索でエラーが発生しました。", mobj選挙人台帳管理.エラー内容), "")

@@ -80,7 +80,7 @@ Public Class frm名簿データ参照
         End Select
     End Sub
 
-    Private Sub txt検索条件_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt頁.KeyPress
+    Private Sub txt頁_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt頁.KeyPress
         If Not 数字フィールド入力チェック(e.KeyChar) Then
             e.Handled = True
         End If
