@@ -59,7 +59,7 @@ Public Class frm申出登録 : Inherits frmベース
     ''' The combo is filled before 画面クリア and before the record is shown. Setting SelectedValue in
     ''' 閲覧申出表示 relies on the items and on the combo being enabled.
     ''' </summary>
-    Private Sub frm閲覧申出_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm申出登録_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim bln成功 As Boolean
         Dim msg As String = ""
@@ -326,7 +326,7 @@ Public Class frm申出登録 : Inherits frmベース
                 strメッセージ = メッセージ編集(strメッセージ, .エラー内容)
             Else
 
-                '選択された閲覧申出データをコールドメンバーにコピー
+                '選択された閲覧申出データをメンバー変数にコピー
                 Me.mobj閲覧申出データ = .Item(0)
 
                 bln成功 = True
@@ -685,22 +685,22 @@ Public Class frm申出登録 : Inherits frmベース
                 '申出者と閲覧者が異なる場合に警告
                 Dim int閲覧者入力行数 As Integer = 0
                 Dim bln警告 As Boolean = False
-                Dim リテラル閲覧者氏名 As String
-                Dim リテラル閲覧者住所 As String
+                Dim str閲覧者氏名 As String
+                Dim str閲覧者住所 As String
 
                 Dim strメッセージ As String
 
                 For i As Integer = 0 To .elt閲覧者.MaxRows - 1
 
-                    リテラル閲覧者氏名 = .elt閲覧者(col.閲覧者氏名, i).Text.Trim
-                    リテラル閲覧者住所 = .elt閲覧者(col.閲覧者住所, i).Text.Trim
+                    str閲覧者氏名 = .elt閲覧者(col.閲覧者氏名, i).Text.Trim
+                    str閲覧者住所 = .elt閲覧者(col.閲覧者住所, i).Text.Trim
 
-                    If リテラル閲覧者氏名 = "" AndAlso リテラル閲覧者住所 = "" Then
+                    If str閲覧者氏名 = "" AndAlso str閲覧者住所 = "" Then
                         Continue For
                     End If
                     int閲覧者入力行数 += 1
 
-                    If リテラル閲覧者氏名 <> .txt申出者氏名.Text.Trim OrElse リテラル閲覧者住所 <> .txt申出者住所.Text.Trim Then
+                    If str閲覧者氏名 <> .txt申出者氏名.Text.Trim OrElse str閲覧者住所 <> .txt申出者住所.Text.Trim Then
                         bln警告 = True
                         .elt閲覧者(col.閲覧者氏名, i).BackColor = 警告背景色
                         .elt閲覧者(col.閲覧者氏名, i).DisabledBackColor = 警告背景色
@@ -739,22 +739,20 @@ Public Class frm申出登録 : Inherits frmベース
     ''' </summary>
     Private Function 活動内容申出様式取得() As String
         Dim int検索 As Integer
-        Dim strJyoho1 As String = ""
         With Me.mobj項目名管理
             int検索 = .項目名抽出データ検索(Me.cbo活動内容.SelectedValue.ToString)
-            strJyoho1 = .Item(int検索).サブアイテム１
+            Return .Item(int検索).サブアイテム１
         End With
-        Return strJyoho1
     End Function
 
     Private Function 閲覧申出削除(ByRef strメッセージ As String) As Boolean
         Dim bln成功 As Boolean = False
-        Dim strID As C閲覧申出管理.st閲覧申出
-        strID = Nothing
-        strID.申請日 = Me.表示対象申請日
-        strID.申請連番 = Me.表示対象申請連番
+        Dim stキー As C閲覧申出管理.st閲覧申出
+        stキー = Nothing
+        stキー.申請日 = Me.表示対象申請日
+        stキー.申請連番 = Me.表示対象申請連番
         With Me.mobj閲覧申出管理
-            bln成功 = .閲覧申出削除(strID)
+            bln成功 = .閲覧申出削除(stキー)
             If bln成功 = False Then
                 strメッセージ = "閲覧申出データのデータベースからの削除でエラーが発生しました。"
                 strメッセージ = strメッセージ & vbCrLf & "(" & .エラー内容 & ")"
@@ -766,15 +764,15 @@ Public Class frm申出登録 : Inherits frmベース
     Private Function 閲覧申出登録(ByRef strメッセージ As String) As Boolean
 
         Dim bln成功 As Boolean = False
-        Dim strID As C閲覧申出管理.st閲覧申出
-        strID = Nothing
-        ' Only 更新 passes the existing key. 新規 and 複写 leave strID as Nothing.
+        Dim stキー As C閲覧申出管理.st閲覧申出
+        stキー = Nothing
+        ' Only 更新 passes the existing key. 新規 and 複写 leave stキー as Nothing.
         If Me.処理モード = 処理モードenum.更新 Then
-            strID.申請日 = Me.表示対象申請日
-            strID.申請連番 = Me.表示対象申請連番
+            stキー.申請日 = Me.表示対象申請日
+            stキー.申請連番 = Me.表示対象申請連番
         End If
 
-        '入力された閲覧申出データをコールドメンバーにコピーする
+        '入力された閲覧申出データをメンバー変数にコピーする
         Me.mobj閲覧申出データ.申請日 = Me.txt申出日.Text
         Me.mobj閲覧申出データ.申出者氏名 = Me.txt申出者氏名.Text
         Me.mobj閲覧申出データ.申出者住所 = Me.txt申出者住所.Text
@@ -799,9 +797,8 @@ Public Class frm申出登録 : Inherits frmベース
             If Me.elt閲覧者(col.閲覧者氏名, i).Text <> "" Then
                 int適正行 += 1
                 ReDim Preserve Me.mobj閲覧申出データ.閲覧者(int適正行)
-                Dim int配列長 As Integer = Me.mobj閲覧申出データ.閲覧者.GetUpperBound(0)
-                Me.mobj閲覧申出データ.閲覧者(int配列長).閲覧者氏名 = Me.elt閲覧者(col.閲覧者氏名, i).Text
-                Me.mobj閲覧申出データ.閲覧者(int配列長).閲覧者住所 = Me.elt閲覧者(col.閲覧者住所, i).Text
+                Me.mobj閲覧申出データ.閲覧者(int適正行).閲覧者氏名 = Me.elt閲覧者(col.閲覧者氏名, i).Text
+                Me.mobj閲覧申出データ.閲覧者(int適正行).閲覧者住所 = Me.elt閲覧者(col.閲覧者住所, i).Text
             End If
         Next
 
@@ -831,7 +828,7 @@ Public Class frm申出登録 : Inherits frmベース
             If 活動内容申出様式取得() = "1" Then
                 bln申出者 = False
             End If
-            bln成功 = .閲覧申出登録(bln申出者, Me.mobj閲覧申出データ, strID)
+            bln成功 = .閲覧申出登録(bln申出者, Me.mobj閲覧申出データ, stキー)
 
             If bln成功 = False Then
                 strメッセージ = "閲覧申出データのデータベースへの登録でエラーが発生しました。"
@@ -846,7 +843,7 @@ Public Class frm申出登録 : Inherits frmベース
 
     Private Function 閲覧目的コンボ設定(ByRef strメッセージ As String) As Boolean
 
-        Dim objID As Cコンボアイテム
+        Dim objコンボアイテム As Cコンボアイテム
         Dim bln成功 As Boolean = False
 
         '■活動内容コンボ設定
@@ -866,16 +863,16 @@ Public Class frm申出登録 : Inherits frmベース
                 Else
                     bln成功 = True
                     'コンボ設定
-                    objID = New Cコンボアイテム
+                    objコンボアイテム = New Cコンボアイテム
 
                     For i = 0 To .項目名件数 - 1
-                        objID.アイテム追加(.Item(i).翻訳１, .Item(i).キー１)
+                        objコンボアイテム.アイテム追加(.Item(i).翻訳１, .Item(i).キー１)
                     Next
 
-                    With objID
+                    With objコンボアイテム
                         .コンボ設定(Me.cbo活動内容)
                     End With
-                    objID = Nothing
+                    objコンボアイテム = Nothing
                 End If
             End If
 
@@ -928,7 +925,6 @@ Public Class frm申出登録 : Inherits frmベース
     '活動内容に応じた入力項目の制限解除
     Private Sub 活動内容別項目設定(ByVal str活動内容CD As String)
 
-        Dim clr As Color = Drawing.Color.Gray
         Dim str様式 As String = 活動内容申出様式取得()
 
         ' 様式 "1": method 個人 only, with no viewers, responsible person, 事項 or range selection.
@@ -1014,7 +1010,7 @@ Public Class frm申出登録 : Inherits frmベース
     Private Sub elt閲覧者_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles elt閲覧者.GotFocus
         With Me.elt閲覧者
             If .ActivePosition.Row < 0 Then
-                .ActivePosition = New GrapeCity.Win.ElTabelle.Position(0, 0)
+                .ActivePosition = New GrapeCity.Win.ElTabelle.Position(col.閲覧者氏名, 0)
             End If
             ' Tag "*" makes the IME setup on row 0 run only on the first focus.
             If .Tag Is Nothing Then .Item(col.閲覧者氏名, 0).ImeMode = Windows.Forms.ImeMode.Hiragana : .Tag = "*"
@@ -1102,7 +1098,7 @@ Public Class frm申出登録 : Inherits frmベース
 
         objForm = New frm表示範囲選択
 
-        Dim strMsg As String
+        Dim str選択範囲 As String
 
         With objForm
             ' The dialog is told whether the range text may be edited and whether the application
@@ -1128,36 +1124,36 @@ Public Class frm申出登録 : Inherits frmベース
                     Me.mobj閲覧申出データ.閲覧範囲_町丁目 = .閲覧範囲情報
                 End If
 
-                strMsg = ""
+                str選択範囲 = ""
 
                 ' The summary is "全投票区" or "全町丁目" when all are chosen. Otherwise the names are
                 ' joined by "、", so A, B and C give A、B、C.
                 If .全てを選択 Then
                     If bln投票区 Then
-                        strMsg = "全投票区"
+                        str選択範囲 = "全投票区"
                     Else
-                        strMsg = "全町丁目"
+                        str選択範囲 = "全町丁目"
                     End If
                 Else
                     For ii As Integer = 0 To .閲覧範囲情報.GetUpperBound(0)
                         If ii >= 1 Then
-                            strMsg += "、"
+                            str選択範囲 += "、"
                         End If
-                        strMsg = strMsg & .閲覧範囲情報(ii).閲覧範囲名
+                        str選択範囲 = str選択範囲 & .閲覧範囲情報(ii).閲覧範囲名
                     Next
                 End If
 
                 ' An empty summary changes neither the text nor the button state. GetUpperBound -1
                 ' on an empty array runs the loop zero times.
-                If strMsg.Length Then
+                If str選択範囲.Length Then
                     If Me.txt閲覧対象者範囲.Text.Length Then
 
                         ' The new summary goes above earlier text, so repeated selections stack
                         ' lines.
-                        Me.txt閲覧対象者範囲.Text = strMsg & vbCrLf & Me.txt閲覧対象者範囲.Text
+                        Me.txt閲覧対象者範囲.Text = str選択範囲 & vbCrLf & Me.txt閲覧対象者範囲.Text
 
                     Else
-                        Me.txt閲覧対象者範囲.Text = strMsg
+                        Me.txt閲覧対象者範囲.Text = str選択範囲
                     End If
 
                     'アイコンの表示

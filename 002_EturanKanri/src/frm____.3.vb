@@ -296,7 +296,6 @@ Public Class frm詳細設定
 		'返り:		True:成功	False;失敗
 		'****************************************************************
 		Dim blnRet As Boolean = False
-		Dim strメッセージ_実行者 As String = ""
 
 		With mobj詳細設定管理
 			' A group with no button checked falls to Case Else and is saved as "2" (blank
@@ -455,22 +454,18 @@ Public Class frm詳細設定
 	End Function
 
     Private Sub cmd参照_ログ用_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd参照_ログ用.Click
-        Dim blnRet As Boolean
-
         With txtログファイル出力先
             ' Passing the Text property ByRef makes VB copy the chosen folder back into the box
             ' when the call returns. MaxLength limits only typing, so a long picked path is caught
             ' at registration, not here.
-            blnRet = フォルダ参照(.Text, "詳細ログ保存先とするフォルダを指定してください。")
+            フォルダ参照(.Text, "詳細ログ保存先とするフォルダを指定してください。")
         End With
 
     End Sub
 
-    Private Sub cmd参照_帳票用_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd参照_公開用.Click
-        Dim blnRet As Boolean
-
+    Private Sub cmd参照_公開用_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd参照_公開用.Click
         With txt公開ファイル出力先
-            blnRet = フォルダ参照(.Text, "抽出ファイル保存先とするフォルダを指定してください。")
+            フォルダ参照(.Text, "抽出ファイル保存先とするフォルダを指定してください。")
         End With
 
     End Sub

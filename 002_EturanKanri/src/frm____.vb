@@ -178,16 +178,15 @@ Partial Public Class frm申出一覧
     ''' <summary>
     ''' 指定の範囲で閲覧申出を検索し表示する
     ''' </summary>
-    ''' <param name="str閲覧日開始"></param>
-    ''' <param name="str閲覧日終了"></param>
+    ''' <param name="str申出日開始"></param>
+    ''' <param name="str申出日終了"></param>
     ''' <param name="strメッセージ"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function 閲覧申出情報表示(ByVal str閲覧日開始 As String, ByVal str閲覧日終了 As String, ByRef strメッセージ As String) As Integer
+    Private Function 閲覧申出情報表示(ByVal str申出日開始 As String, ByVal str申出日終了 As String, ByRef strメッセージ As String) As Integer
 
         閲覧申出情報表示 = -1
         Dim i処理行 As Integer = 0
-        Dim str前フラグ As String = ""
 
         '   さらに見るは非表示
         Me.chk複写登録.Enabled = False
@@ -200,7 +199,7 @@ Partial Public Class frm申出一覧
         '   閲覧申出を対象範囲でサーチ
         With Me.mobj閲覧申出管理
             ' A failed search returns -1, and the caller shows the message as an error.
-            If .閲覧申出検索(str閲覧日開始, str閲覧日終了, "", False) = False Then
+            If .閲覧申出検索(str申出日開始, str申出日終了, "", False) = False Then
                 strメッセージ = "閲覧申出情報の取得でエラーが発生しました。"
                 strメッセージ = メッセージ編集(strメッセージ, .エラー内容)
                 Return 閲覧申出情報表示
@@ -222,7 +221,7 @@ Partial Public Class frm申出一覧
                 Me.elt申出.MaxRows = .閲覧申出件数
             End If
 
-            Dim i担当者行数 As Integer
+            Dim i申出先頭行 As Integer
             Dim i行 As Integer
             '   検索結果一覧ループ
             For i行 = 0 To .閲覧申出件数 - 1
@@ -245,7 +244,7 @@ Partial Public Class frm申出一覧
 
                     '   とりあえず閲覧者分行をマージ
                     '       --> ５閲覧者を超える場合は消す
-                    i担当者行数 = i処理行
+                    i申出先頭行 = i処理行
 
                     '   閲覧者、（閲覧者住所）
                     For i閲覧者 As Integer = 0 To .閲覧者.GetUpperBound(0)
@@ -257,17 +256,17 @@ Partial Public Class frm申出一覧
                             ' needs one more row.
                             Me.elt申出.MaxRows += 1
                             '   閲覧者行のマージ不一致
-                            Me.elt申出.RowHeaders.Merge(New GrapeCity.Win.ElTabelle.Range(col.非表示_申請日, i担当者行数, col.非表示_申請日, i処理行))
+                            Me.elt申出.RowHeaders.Merge(New GrapeCity.Win.ElTabelle.Range(col.非表示_申請日, i申出先頭行, col.非表示_申請日, i処理行))
                             ' Each inspector row gets half the base height. With 54, two
                             ' inspectors give two rows of 27, and three give three rows of 27.
                             Me.elt申出.Rows(i処理行 - 1).Height = CInt(一覧１行高さ / 2)
                             Me.elt申出.Rows(i処理行).Height = CInt(一覧１行高さ / 2)
                             '   対象者行のマージ不一致
-                            Me.elt申出.Merge(New GrapeCity.Win.ElTabelle.Range(col.申出日, i担当者行数, col.申出日, i処理行))
-                            Me.elt申出.Merge(New GrapeCity.Win.ElTabelle.Range(col.申出者, i担当者行数, col.申出者, i処理行))
-                            Me.elt申出.Merge(New GrapeCity.Win.ElTabelle.Range(col.代表者, i担当者行数, col.代表者, i処理行))
-                            Me.elt申出.Merge(New GrapeCity.Win.ElTabelle.Range(col.利用目的, i担当者行数, col.利用目的, i処理行))
-                            Me.elt申出.Merge(New GrapeCity.Win.ElTabelle.Range(col.閲覧範囲, i担当者行数, col.閲覧範囲, i処理行))
+                            Me.elt申出.Merge(New GrapeCity.Win.ElTabelle.Range(col.申出日, i申出先頭行, col.申出日, i処理行))
+                            Me.elt申出.Merge(New GrapeCity.Win.ElTabelle.Range(col.申出者, i申出先頭行, col.申出者, i処理行))
+                            Me.elt申出.Merge(New GrapeCity.Win.ElTabelle.Range(col.代表者, i申出先頭行, col.代表者, i処理行))
+                            Me.elt申出.Merge(New GrapeCity.Win.ElTabelle.Range(col.利用目的, i申出先頭行, col.利用目的, i処理行))
+                            Me.elt申出.Merge(New GrapeCity.Win.ElTabelle.Range(col.閲覧範囲, i申出先頭行, col.閲覧範囲, i処理行))
                         End If
                         '   閲覧者
                         With .閲覧者(i閲覧者)
@@ -304,8 +303,8 @@ Partial Public Class frm申出一覧
     Private Sub cmdカレンダー_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdカレンダー開始.Click, cmdカレンダー終了.Click
 
         Dim obj操作対象 As System.Windows.Forms.TextBox
-        Dim obj閲覧日カレンダー As New frmカレンダー
-        Dim datテスト As Date
+        Dim objカレンダー As New frmカレンダー
+        Dim dte選択日付 As Date
 
         ' One handler serves both calendar buttons, and the sender's name picks the text box to
         ' fill.
@@ -315,11 +314,11 @@ Partial Public Class frm申出一覧
             obj操作対象 = Me.txt日付終了
         End If
 
-        With obj閲覧日カレンダー
+        With objカレンダー
             ' The current text is only used as the preset if it parses, otherwise the calendar
             ' keeps its own default.
-            If C日付.TryParse(obj操作対象.Text, datテスト) Then
-                .選択日付 = datテスト
+            If C日付.TryParse(obj操作対象.Text, dte選択日付) Then
+                .選択日付 = dte選択日付
             End If
 
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -327,7 +326,7 @@ Partial Public Class frm申出一覧
             End If
         End With
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
-        obj閲覧日カレンダー.Dispose()
+        objカレンダー.Dispose()
     End Sub
 
     Private Sub cmd申出新規登録_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd申出新規登録.Click

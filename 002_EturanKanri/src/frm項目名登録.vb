@@ -13,7 +13,7 @@ Public Class frm項目名登録
     Private mint区分位置 As Integer = -1
 
     '   区分(cbo区分の順)
-    Private ReadOnly m区分() As String = {"32", "1", "2"}
+    Private ReadOnly m区分() As String = {c区分_活動の内容, "1", "2"}
     Private Const c区分_活動の内容 As String = "32"
 
     '   様式(活動の内容のサブアイテム１):一覧の値は選択肢の位置
