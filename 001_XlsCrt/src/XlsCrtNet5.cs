@@ -3,8 +3,8 @@ using System.Runtime.CompilerServices;
 
 internal class __boxed_System_Int32
 {
-	// Campos
-	public int cbh;
+	// Fields
+	public int value;
 
 	// Constructors
 	public __boxed_System_Int32()
@@ -14,8 +14,8 @@ internal class __boxed_System_Int32
 
 internal class __boxed_System_Double
 {
-	// Campos
-	public double cbi;
+	// Fields
+	public double value;
 
 	// Constructors
 	public __boxed_System_Double()
