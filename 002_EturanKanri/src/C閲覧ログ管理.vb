@@ -44,10 +44,10 @@ Public Class C閲覧ログ管理
 
         '------------------------------------------------------------------------------------------------
         '閲覧者情報重複なし
-        '引数:閲覧者情報:閲覧者(氏名・住所)の重複を除いたもの(閲覧の順)
-        '     閲覧日付情報:閲覧日の重複を除いたもの(日付の順)
+        '引数:ast閲覧者情報:閲覧者(氏名・住所)の重複を除いたもの(閲覧の順)
+        '     ast閲覧日付情報:閲覧日の重複を除いたもの(日付の順)
         '------------------------------------------------------------------------------------------------
-        Public Sub 閲覧者情報重複なし(ByRef 閲覧者情報() As st閲覧者情報, ByRef 閲覧日付情報() As st閲覧者情報)
+        Public Sub 閲覧者情報重複なし(ByRef ast閲覧者情報() As st閲覧者情報, ByRef ast閲覧日付情報() As st閲覧者情報)
             Dim lst閲覧者 As New List(Of st閲覧者情報)
             Dim lst閲覧日 As New List(Of st閲覧者情報)
             For Each st As st閲覧者情報 In Me.閲覧者情報
@@ -55,8 +55,8 @@ Public Class C閲覧ログ管理
                 If lst閲覧日.FindIndex(Function(x) x.閲覧日 = st.閲覧日) < 0 Then lst閲覧日.Add(st)
             Next
             lst閲覧日.Sort(Function(x, y) String.CompareOrdinal(x.閲覧日, y.閲覧日))
-            閲覧者情報 = lst閲覧者.ToArray()
-            閲覧日付情報 = lst閲覧日.ToArray()
+            ast閲覧者情報 = lst閲覧者.ToArray()
+            ast閲覧日付情報 = lst閲覧日.ToArray()
         End Sub
     End Structure
 

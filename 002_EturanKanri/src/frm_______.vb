@@ -113,12 +113,9 @@ Public Class frmメインメニュー
 
     Private Sub cmd名簿管理システム名簿データ取り込み_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd名簿管理システム名簿データ取り込み.Click
 
-        Dim strPath As String
         ' The path is plain concatenation with no separator added, so one of the two parts must
         ' supply it.
-        strPath = gstrMyPath & gobjIni情報.Import_EXE_MeiboKanri
-
-        EXE実行(strPath, "")
+        EXE実行(gstrMyPath & gobjIni情報.Import_EXE_MeiboKanri, "")
 
     End Sub
 
@@ -128,10 +125,7 @@ Public Class frmメインメニュー
     ''' </summary>
     Private Sub cmd期日前投票システム名簿データ取り込み_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd期日前投票システム名簿データ取り込み.Click
 
-        Dim strPath As String
-        strPath = gstrMyPath & gobjIni情報.Import_EXE_Kijitsu
-
-        EXE実行(strPath, "")
+        EXE実行(gstrMyPath & gobjIni情報.Import_EXE_Kijitsu, "")
 
     End Sub
 

@@ -37,7 +37,7 @@ Public Module mdlメイン
     '引数:strPath:アプリケーションフォルダ(末尾\)
     '------------------------------------------------------------------------------------------------
     Public Function 初期処理(ByVal strPath As String, ByRef strエラー As String) As Boolean
-        'ファイル名の和暦をIsDate/CDateで扱えるよう、日本語(西暦)にする
+        '入力された和暦の日付をIsDate/CDateで扱えるよう、日本語(西暦)にする
         Thread.CurrentThread.CurrentCulture = New CultureInfo("ja-JP")
 
         gstrMyPath = strPath
