@@ -20,8 +20,7 @@ Public Module テスト環境
     Public Function 開始(Optional ByVal bln更新可 As Boolean = True, Optional ByVal str設定 As String = "") As String
         Dim strフォルダ As String = IO.Path.Combine(IO.Path.GetTempPath(), "eturan_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(strフォルダ)
-        Dim strExe As String = AppDomain.CurrentDomain.BaseDirectory
-        IO.File.Copy(IO.Path.Combine(strExe, "Schema.sql"), IO.Path.Combine(strフォルダ, "Schema.sql"))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Schema.sql"), IO.Path.Combine(strフォルダ, "Schema.sql"))
         IO.File.WriteAllText(IO.Path.Combine(strフォルダ, "EturanKanri.ini"),
             "DBFile=test.db" & vbLf & "ユーザーID=tester" & vbLf & "DB更新可=" & If(bln更新可, "1", "0") & vbLf & str設定)
         応答.Clear()

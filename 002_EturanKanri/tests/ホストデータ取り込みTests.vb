@@ -29,8 +29,7 @@ Public Class ホストデータ取り込みTests
     End Function
 
     Private Shared Sub 詳細設定(ByVal str行数 As String, ByVal str附番 As String)
-        Dim obj As New C詳細設定管理 With {.名簿データ１頁行数 = str行数, .行番号も附番 = str附番}
-        Assert.True(obj.詳細設定登録())
+        Assert.True(New C詳細設定管理 With {.名簿データ１頁行数 = str行数, .行番号も附番 = str附番}.詳細設定登録())
     End Sub
 
     <Fact>
@@ -274,14 +273,14 @@ Public Class ホストデータ取り込みTests
 
         '改行なし:一行文字数ずつ。改行を含むレコード、足りない最後のレコードは誤り、終わりの改行はEOF
         Dim strPath2 As String = IO.Path.Combine(strフォルダ, "fix_noline.txt")
-        For Each strファイル As String In {"01山田太郎X02鈴木次郎Y" & vbCrLf, "01山田太郎X02鈴" & vbCrLf & "次郎Y03佐"}
-            IO.File.WriteAllText(strPath2, strファイル, Text.Encoding.GetEncoding("Shift_JIS"))
+        For Each strファイル内容 As String In {"01山田太郎X02鈴木次郎Y" & vbCrLf, "01山田太郎X02鈴" & vbCrLf & "次郎Y03佐"}
+            IO.File.WriteAllText(strPath2, strファイル内容, Text.Encoding.GetEncoding("Shift_JIS"))
             Dim obj As New Cテキスト固定長改行なし With {.一行文字数 = 7, .項目別文字数 = {2, 4}}
             Assert.True(obj.Open(strPath2, Cテキストベース.EncodingEnum.ShiftJis))
             Assert.True(obj.Read(strデータ, blnEOF))
             Assert.Equal({"01", "山田太郎"}, strデータ)
             Dim bln2件目 As Boolean = obj.Read(strデータ, blnEOF)
-            Assert.Equal(strファイル.StartsWith("01山田太郎X02鈴木"), bln2件目)
+            Assert.Equal(strファイル内容.StartsWith("01山田太郎X02鈴木"), bln2件目)
             If bln2件目 Then
                 Assert.Equal({"02", "鈴木次郎"}, strデータ)
             Else

@@ -5,13 +5,13 @@ Imports iClassLibrary
 ''' </summary>
 Public Class 詳細ログTests
 
-    Private mstrログ As String
+    Private mstrログファイル出力先 As String
 
     '申出2件・閲覧3回と詳細ログファイル(閲覧端末が書くもの)を置く
     Private Sub 準備()
-        mstrログ = IO.Path.Combine(開始(), "log")
-        IO.Directory.CreateDirectory(mstrログ)
-        実行("INSERT INTO [詳細設定] ([ログファイル出力先]) VALUES ('" & mstrログ & "')")
+        mstrログファイル出力先 = IO.Path.Combine(開始(), "log")
+        IO.Directory.CreateDirectory(mstrログファイル出力先)
+        実行("INSERT INTO [詳細設定] ([ログファイル出力先]) VALUES ('" & mstrログファイル出力先 & "')")
         実行("INSERT INTO [閲覧申出] ([申請日], [申請連番], [申出者氏名], [申出者住所]) VALUES ('2024/04/01', 1, '山田太郎', '東京都'), ('2024/04/02', 3, '調査会', '大阪府')")
         実行("INSERT INTO [閲覧ログ] ([申請日], [申請連番], [閲覧連番], [閲覧日], [閲覧者氏名], [ログイン時刻]) VALUES ('2024/04/01', 1, 2, '2024/04/20', '鈴木', '100000')," &
              " ('2024/04/01', 1, 1, '2024/04/05', '佐藤', '090000'), ('2024/04/02', 3, 1, '2024/04/10', '田中', '130000')")
@@ -73,7 +73,7 @@ Public Class 詳細ログTests
     <Fact>
     Public Sub 詳細ログファイルがないか読めないときは警告にまとめ残りを表示し保存先が未設定なら表示できない()
         準備()
-        IO.File.Delete(IO.Path.Combine(mstrログ, "20240401_001_002.log"))
+        IO.File.Delete(IO.Path.Combine(mstrログファイル出力先, "20240401_001_002.log"))
         ログ("20240402_003_001.log", "20240402,3,1,2024/04/10,130500,000900,05,020,0100,30", "20240402,3,1,2024/04/10,1305")
         Using frm As New frm使用者閲覧詳細ログ
             frm.Show()
@@ -132,7 +132,7 @@ Public Class 詳細ログTests
     End Sub
 
     Private Sub ログ(ByVal strファイル As String, ByVal ParamArray str行() As String)
-        IO.File.WriteAllText(IO.Path.Combine(mstrログ, strファイル), String.Join(vbCrLf, str行) & vbCrLf, Text.Encoding.GetEncoding("Shift_JIS"))
+        IO.File.WriteAllText(IO.Path.Combine(mstrログファイル出力先, strファイル), String.Join(vbCrLf, str行) & vbCrLf, Text.Encoding.GetEncoding("Shift_JIS"))
     End Sub
 
     '一覧の行ごとに「行見出し|閲覧日|閲覧申出者|閲覧者|閲覧時刻|区簿冊頁|行」

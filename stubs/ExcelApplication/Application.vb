@@ -87,7 +87,7 @@ Public Class Workbook
                     cells.Add(If(cell Is Nothing, "", formatter.FormatCellValue(cell).Replace(vbLf, " / ")))
                 Next
             End If
-            text.AppendLine(String.Join(vbTab, cells).TrimEnd(CChar(vbTab)))
+            text.AppendLine(String.Join(vbTab, cells).TrimEnd(ControlChars.Tab))
         Next
         Dim folder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SPOOL")
         Directory.CreateDirectory(folder)

@@ -106,7 +106,7 @@ Public Class Sheet
             mRows.DefaultHeight = If(value.RowHeight > 0, value.RowHeight, Font.Height + 8)
             Dim lines As Integer = 1
             For Each caption As String In value.Captions
-                lines = Math.Max(lines, caption.Split(ChrW(10)).Length)
+                lines = Math.Max(lines, caption.Split(ControlChars.Lf).Length)
             Next
             mHeaderHeight = lines * Font.Height + 8
             mRowHeaderWidth = If(value.RowHeaderWidth >= 0, value.RowHeaderWidth, 40)
