@@ -341,7 +341,7 @@ end_p:
     ''' <remarks></remarks>
     Private Sub cmdカレンダー_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdカレンダー開始.Click, cmdカレンダー終了.Click
         Dim dt日 As DateTime
-        Dim mfrmカレンダー As New frmカレンダー
+        Dim objカレンダー As New frmカレンダー
         Dim txt対象 As TextBox
 
         '押されたボタンに応じて値を返す先を切り替え
@@ -350,7 +350,7 @@ end_p:
         Else
             txt対象 = Me.txt日付終了
         End If
-        With mfrmカレンダー
+        With objカレンダー
             If C日付.TryParse(txt対象.Text, dt日) Then
                 .選択日付 = dt日
             End If
@@ -360,7 +360,7 @@ end_p:
                 txt対象.Text = C日付.和暦変換(.選択日付, "gy年M月d日")
             End If
         End With
-        mfrmカレンダー.Dispose()
+        objカレンダー.Dispose()
 
     End Sub
 

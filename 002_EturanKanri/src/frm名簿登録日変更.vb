@@ -43,9 +43,9 @@ Public Class frm名簿登録日変更
 
     Private Sub cmdカレンダー_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdカレンダー.Click
         Dim dte選択日付 As Date
-        Dim mfrmカレンダー As New frmカレンダー
+        Dim objカレンダー As New frmカレンダー
 
-        With mfrmカレンダー
+        With objカレンダー
             If C日付.TryParse(Me.txt名簿登録日.Text, dte選択日付) Then
                 .選択日付 = dte選択日付
             End If
@@ -53,7 +53,7 @@ Public Class frm名簿登録日変更
                 Me.txt名簿登録日.Text = C日付.和暦変換(.選択日付, "gy年M月d日")
             End If
         End With
-        mfrmカレンダー.Dispose()
+        objカレンダー.Dispose()
     End Sub
 
     Private Sub cmd変更_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd変更.Click
